@@ -54,4 +54,19 @@ Partial Public Class frmChartOfAccounts
     ''' string, so using it before it is set adds no text rather than throwing.
     ''' </summary>
     Private msModuleName As String
+
+    ''' <summary>
+    ''' The gift-card-only export books just the gift card, the Deposit1 bank line and the prefix,
+    ''' so with that option the rest of the sales group is disabled.
+    ''' </summary>
+    Private Sub GiftCardsOnlyOrNot()
+        Try
+            Dim aUsed() As Control = {chkGiftCard, Label_GiftCard, txtGiftCardDebit, txtGiftCardCredit, txtGiftCardName, Label_Bank12, txtDeposit1Name2}
+            For Each MyControl As Control In GroupBoxSales.Controls
+                MyControl.Enabled = Not chkGiftCardsOnly.Checked OrElse aUsed.Contains(MyControl)
+            Next
+        Catch ex As Exception
+            WriteToErrorLog(msModuleName, "GiftCardsOnlyOrNot", ex.Message, Erl)
+        End Try
+    End Sub
 End Class

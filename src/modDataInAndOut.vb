@@ -1904,6 +1904,7 @@ Public Module modDataInAndOut
                     ReDim Preserve MyStructure.Details(iCounter)
                     MyStructure.Details(iCounter).Amount = MakeZeroIfNull(dr("Amount").ToString, "")
                     MyStructure.Details(iCounter).Category = ReturnNothingIfNull(dr("Category").ToString)
+                    MyStructure.Details(iCounter).ID = MakeZeroIfNull(dr("DetailID").ToString, "")
 
 
                 Loop 'While dr.Read

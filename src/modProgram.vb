@@ -272,11 +272,12 @@ Public Module modProgram
 
             gbClearViewMultiUser = ReadIni("ClearView", "gbClearViewMultiUser", False)
             gsClearViewURL = ReadIni("ClearView", "gsClearViewURL", "https://www.qssweb.com/clearview/mcdsso/mcdsso.aspx")
-            gsClearViewSupName = ReadIni("ClearView", "gbWebServiceOverWriteSecurity", True)
-            gsClearViewSupName = ReadIni("ClearView", "gsWebService", "webservice.example")
-            gsClearViewSupName = ReadIni("ClearView", "gbWebServiceSecure", True)
-            gsClearViewSupName = ReadIni("ClearView", "gbCertificateAcceptAny", False)
-            gsClearViewSupName = ReadIni("ClearView", "goSecurityProtocolType", 192)
+            gbWebServiceOverWriteSecurity = ReadIni("ClearView", "gbWebServiceOverWriteSecurity", True)
+            gsWebService = ReadIni("ClearView", "gsWebService", "webservice.example")
+            gsWebServicePath = ReadIni("ClearView", "gsWebServicePath", "https://webservice.example/evbevio/rest/")
+            gbWebServiceSecure = ReadIni("ClearView", "gbWebServiceSecure", True)
+            gbCertificateAcceptAny = ReadIni("ClearView", "gbCertificateAcceptAny", False)
+            goSecurityProtocolType = ReadIni("ClearView", "goSecurityProtocolType", 192)
 
             ' The same flag picks the store for both load and save. Multi-user credentials live in
             ' the per-user registry through GetSetting/SaveSetting, and the others live in the INI
@@ -313,8 +314,9 @@ Public Module modProgram
             WriteToLog(msModuleName & "\SaveProgramSettings")
 
             writeIni("ClearView", "gbClearViewMultiUser", gbClearViewMultiUser)
-            writeIni("ClearView", "gbWebServiceOverWriteSecurity", gsClearViewSupName)
+            writeIni("ClearView", "gbWebServiceOverWriteSecurity", gbWebServiceOverWriteSecurity)
             writeIni("ClearView", "gsWebService", gsWebService)
+            writeIni("ClearView", "gsWebServicePath", gsWebServicePath)
             writeIni("ClearView", "gbWebServiceSecure", gbWebServiceSecure)
             writeIni("ClearView", "gbCertificateAcceptAny", gbCertificateAcceptAny)
             writeIni("ClearView", "goSecurityProtocolType", goSecurityProtocolType)
