@@ -115,7 +115,7 @@ Public Class frmAccountingSummary
                 oColumn.Tag = "Sales_Gift_Card"
 
                 oColumn = .Columns.Add("OtherPayment", 100, HorizontalAlignment.Right)
-                oColumn.Tag = "OtherPayment"
+                oColumn.Tag = "OtherPayments"
 
                 oColumn = .Columns.Add("Visa_Mobile", 100, HorizontalAlignment.Right)
                 oColumn.Tag = "Sales_Visa_Mobile"

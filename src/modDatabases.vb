@@ -5,7 +5,7 @@ Public Module modDatabases
     ''' This is the shared connection to data.db. Every helper that takes an optional connection
     ''' falls back to it.
     ''' </summary>
-    Public db As OleDbConnection
+    Public db As New OleDbConnection
     Private msModuleName As String = "modDatabases"
     ''' <summary>
     ''' Both database files sit next to the executable, not in a per-user folder.
@@ -389,6 +389,10 @@ Public Module modDatabases
             AddColumnToTable(MyTableName, "Row", AccessDataType_e.INTEGER_e)
             AddColumnToTable(MyTableName, "Code", AccessDataType_e.TEXT_e, "(8)")
 
+            MyTableName = "tblVersion"
+            CreateAccessTable(MyTableName)
+            AddColumnToTable(MyTableName, "MyVersion", AccessDataType_e.TEXT_e, "(50)")
+
 
             ' The translations live in a separate file with its own connection. Every helper call
             ' in this block is given dbTransaltion explicitly, otherwise it would act on db.
@@ -467,7 +471,7 @@ Public Module modDatabases
                 Case AccessDataType_e.LONG_e
                     sReturn = "LONG"
                 Case AccessDataType_e.MEMO_e
-                    sReturn = "MENO"
+                    sReturn = "MEMO"
                 Case AccessDataType_e.SINGLE_e
                     sReturn = "SINGLE"
                 Case AccessDataType_e.TEXT_e
@@ -835,7 +839,7 @@ Public Module modDatabases
         Return bReturn
     End Function
 
-    Public Function GetApplicationVersion(Optional ByVal ID As Long = 0) As String
+    Public Function GetApplicationVersion(Optional ByRef ID As Long = 0) As String
         Dim sReturn As String = ""
         Dim cmd As New OleDbCommand
         Dim dr As OleDbDataReader
