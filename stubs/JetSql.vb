@@ -140,7 +140,7 @@ Namespace Global.System.Data.OleDb
 
         ' A value bound into a column of type decl, stored as Jet would take it.
         Private Function ToSqlite(ByVal v As Object, ByVal decl As String) As Object
-            If v Is Nothing OrElse v Is DBNull.Value Then Return DBNull.Value
+            If v Is DBNull.Value Then Return If(Kind(decl) = "YESNO", CObj(0), DBNull.Value)
             If TypeOf v Is Boolean Then Return If(CBool(v), -1, 0)
             If TypeOf v Is Date Then Return DateText(CDate(v))
             If TypeOf v Is Decimal Then Return CDbl(v)
@@ -208,8 +208,11 @@ Namespace Global.System.Data.OleDb
             If m.Success Then
                 CheckType(m.Groups(2).Value)
                 Dim def As String = Regex.Replace(Translate(m.Groups(2).Value, n), "\bCOUNTER\b", "INTEGER", Opt)
-                ' SQLite's ADD COLUMN takes no NOT NULL or computed DEFAULT: such a column is added by a rebuild.
-                If Regex.IsMatch(def, "\bNOT\s+NULL\b|\bDEFAULT\s*\(", Opt) Then
+                ' A Jet Yes/No field holds no Null: it is No until set.
+                If Regex.IsMatch(def, "^\s*\S+\s+(YESNO|BIT|LOGICAL)\b(?!.*\bDEFAULT\b)", Opt) Then def &= " NOT NULL DEFAULT 0"
+                ' SQLite's ADD COLUMN takes no computed DEFAULT, nor NOT NULL without a DEFAULT:
+                ' such a column is added by a rebuild.
+                If Regex.IsMatch(def, "\bDEFAULT\s*\(|^(?!.*\bDEFAULT\b).*\bNOT\s+NULL\b", Opt) Then
                     Rebuild(c, Bare(m.Groups(1).Value), def)
                     Return Nothing
                 End If
@@ -250,6 +253,7 @@ Namespace Global.System.Data.OleDb
 
             Using cmd As New SqliteCommand(sql, c)
                 For k As Integer = 1 To n
+                    If pars(k - 1).Value Is Nothing Then Throw Fail("Parameter " & pars(k - 1).ParameterName & " has no default value.")
                     cmd.Parameters.Add(New SqliteParameter("@p" & k, ToSqlite(pars(k - 1).Value, If(target.ContainsKey(k), target(k), ""))))
                 Next
                 Using r As SqliteDataReader = cmd.ExecuteReader()
