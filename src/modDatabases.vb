@@ -820,7 +820,7 @@ Public Module modDatabases
                 VerifyDatabase()
 
                 If RecordMyApplicationVersion() Then
-                    bReturn = VerifyApplicationVersion
+                    bReturn = VerifyApplicationVersion()
                 End If
             End If
 

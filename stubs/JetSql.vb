@@ -213,7 +213,9 @@ Namespace Global.System.Data.OleDb
                 ' SQLite's ADD COLUMN takes no computed DEFAULT, nor NOT NULL without a DEFAULT:
                 ' such a column is added by a rebuild.
                 If Regex.IsMatch(def, "\bDEFAULT\s*\(|^(?!.*\bDEFAULT\b).*\bNOT\s+NULL\b", Opt) Then
-                    Rebuild(c, Bare(m.Groups(1).Value), def)
+                    Dim table As String = Bare(m.Groups(1).Value), col As String = Bare(Regex.Match(def, "^\s*\S+").Value)
+                    If Columns(c, table).ContainsKey(col) Then Throw Fail("Field '" & col & "' already exists in table '" & table & "'.")
+                    Rebuild(c, table, def)
                     Return Nothing
                 End If
                 sql = "ALTER TABLE " & m.Groups(1).Value & " ADD COLUMN " & def
@@ -289,7 +291,10 @@ Namespace Global.System.Data.OleDb
             If found.Count = 0 Then Throw Fail("Cannot find table or constraint.")
             table = found(0)(0).ToString
             Dim sql As String = found(0)(1).ToString
-            sql = Regex.Replace(sql.Substring(0, sql.LastIndexOf(")"c)), "^CREATE\s+TABLE\s+(""[^""]*""|\[[^\]]*\]|[^\s(]+)", "CREATE TABLE [jet_rebuild]", Opt) & ", " & addition & ")"
+            sql = Regex.Replace(sql.Substring(0, sql.LastIndexOf(")"c)), "^CREATE\s+TABLE\s+(""[^""]*""|\[[^\]]*\]|[^\s(]+)", "CREATE TABLE [jet_rebuild]", Opt) & ")"
+            ' A column goes before the table's constraints, a constraint after them.
+            Dim at As Match = Regex.Match(sql, ",\s*CONSTRAINT\s", Opt)
+            sql = sql.Insert(If(at.Success AndAlso Not addition.StartsWith("CONSTRAINT"), at.Index, sql.Length - 1), ", " & addition)
             Dim others As List(Of Object()) = Exec(c, "SELECT sql FROM sqlite_master WHERE type IN ('index','trigger') AND tbl_name=@p1 AND sql IS NOT NULL", table)
             Dim cols As String = String.Join(", ", Columns(c, table).Keys.Select(Function(x) "[" & x & "]"))
             Exec(c, "PRAGMA foreign_keys=OFF")
