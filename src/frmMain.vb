@@ -17,8 +17,8 @@ Public Class frmMain
         Try
             LoadFormPosition(Me)
             LoadProgramSettings()
-            VerifyApplicationVersion()
             ConnectToDatabase(db)
+            VerifyApplicationVersion()
             ConnectToDatabase(dbTransaltion, gsTransaltionDatabasePath)
             ReadFromRegistry(Security_e.UniqueIdentifier, gsUniqueID)
             LogOpenOnTheServer()
