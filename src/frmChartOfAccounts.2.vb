@@ -173,11 +173,79 @@ Partial Public Class frmChartOfAccounts
 
     End Sub
 
-    ''' <summary>
-    ''' This handler has no Handles clause, so it runs only when attached with AddHandler. Until
-    ''' then, toggling the checkbox leaves the group unchanged.
-    ''' </summary>
-    Private Sub chkDifferenceEnable_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub Label2_Click(sender As Object, e As EventArgs) Handles Label2.Click
+
+    End Sub
+
+    Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
+
+    End Sub
+
+    Private Sub Label_McDelivery_Click(sender As Object, e As EventArgs) Handles Label_McDelivery.Click
+
+    End Sub
+
+    Private Sub chkGiftCard_CheckedChanged(sender As Object, e As EventArgs) Handles chkGiftCard.CheckedChanged
+
+    End Sub
+
+    Private Sub chkMcDelivery_CheckedChanged(sender As Object, e As EventArgs) Handles chkMcDelivery.CheckedChanged
+
+    End Sub
+
+    Private Sub chkSkipTheDishes_CheckedChanged(sender As Object, e As EventArgs) Handles chkSkipTheDishes.CheckedChanged
+
+    End Sub
+
+    Private Sub chkUber_CheckedChanged(sender As Object, e As EventArgs) Handles chkUber.CheckedChanged
+
+    End Sub
+
+    Private Sub txtGSTCredit_TextChanged(sender As Object, e As EventArgs) Handles txtGSTCredit.TextChanged
+
+    End Sub
+
+    Private Sub txtGiftCardCredit_TextChanged(sender As Object, e As EventArgs) Handles txtGiftCardCredit.TextChanged
+
+    End Sub
+
+    Private Sub txtGiftCardDebit_TextChanged(sender As Object, e As EventArgs) Handles txtGiftCardDebit.TextChanged
+
+    End Sub
+
+    Private Sub txtGiftCardName_TextChanged(sender As Object, e As EventArgs) Handles txtGiftCardName.TextChanged
+
+    End Sub
+
+    Private Sub txtMcDeliveryCredit_TextChanged(sender As Object, e As EventArgs) Handles txtMcDeliveryCredit.TextChanged
+
+    End Sub
+
+    Private Sub txtMcDeliveryDebit_TextChanged(sender As Object, e As EventArgs) Handles txtMcDeliveryDebit.TextChanged
+
+    End Sub
+
+    Private Sub txtMcDeliveryName_TextChanged(sender As Object, e As EventArgs) Handles txtMcDeliveryName.TextChanged
+
+    End Sub
+
+    Private Sub txtPSTCredit_TextChanged(sender As Object, e As EventArgs) Handles txtPSTCredit.TextChanged
+
+    End Sub
+
+    Private Sub txtSkipTheDishesDebit_TextChanged(sender As Object, e As EventArgs) Handles txtSkipTheDishesDebit.TextChanged
+
+    End Sub
+
+    Private Sub txtUberCredit_TextChanged(sender As Object, e As EventArgs) Handles txtUberCredit.TextChanged
+
+    End Sub
+
+    Private Sub txtUberDebit_TextChanged(sender As Object, e As EventArgs) Handles txtUberDebit.TextChanged
+
+    End Sub
+
+    Private Sub chkDifferenceEnable_CheckedChanged(sender As Object, e As EventArgs) Handles chkDifferenceEnable.CheckedChanged
         ' Disabling a GroupBox also disables every control inside it, so the whole set of
         ' unbalanced-difference settings turns on or off together. Checked enables them and
         ' unchecked disables them. The group follows the checkbox only when this handler runs, so
@@ -185,11 +253,7 @@ Partial Public Class frmChartOfAccounts
         GroupBoxUnbalance.Enabled = chkDifferenceEnable.Checked
     End Sub
 
-    ''' <summary>
-    ''' Like the difference handler, this one has no Handles clause and runs only when attached with
-    ''' AddHandler.
-    ''' </summary>
-    Private Sub chkGiftCardsOnly_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkGiftCardsOnly_CheckedChanged(sender As Object, e As EventArgs) Handles chkGiftCardsOnly.CheckedChanged
         ' The handler ignores sender and the new Checked value and just reruns GiftCardsOnlyOrNot.
         ' Setting the checkbox in code refreshes the option the same way a click does.
         GiftCardsOnlyOrNot()

@@ -94,16 +94,17 @@ Public Class frmExportedToAcomba
 
                         DirInfo = New DirectoryInfo(sCompanyPath)
 
-                        ' Only files named GlImport whose extension starts with 0 are listed;
-                        ' other files in the folder are ignored.
-                        AllFiles = DirInfo.GetFiles("GlImport.0*")
+                        ' Only files named GlImport with a numeric extension (the company's
+                        ' unique number, then the day count or day) are listed; other files in the
+                        ' folder are ignored.
+                        AllFiles = DirInfo.GetFiles("GlImport.*")
 
                         For Each MyFile In AllFiles
 
                             newitem = New ListViewItem
                             ' Companies can share an export folder, so a file already in the list
                             ' is skipped instead of appearing twice.
-                            If EntryExists(MyFile.FullName) Then
+                            If EntryExists(MyFile.FullName) Or Not IsNumeric(MyFile.Extension.Substring(1)) Then
 
                             Else
                                 newitem.Text = ""
@@ -170,17 +171,17 @@ Public Class frmExportedToAcomba
     End Function
 
 
-    Private Sub cmdRefresh_Click(sender As System.Object, e As System.EventArgs) Handles cmdRefresh.Click
+    Private Sub cmdRefresh_Click(sender As System.Object, e As System.EventArgs) Handles cmdRefresh.Click, RefreshToolStripMenuItem.Click
 
         LoadTheList(ListView1)
 
     End Sub
-    Private Sub cmdCheckAll_Click(sender As System.Object, e As System.EventArgs) Handles cmdCheckAll.Click
+    Private Sub cmdCheckAll_Click(sender As System.Object, e As System.EventArgs) Handles cmdCheckAll.Click, CheckAllToolStripMenuItem.Click
 
         CheckUnCheckAllListViewItems(ListView1, True)
 
     End Sub
-    Private Sub cmdUncheck_Click(sender As System.Object, e As System.EventArgs) Handles cmdUncheck.Click
+    Private Sub cmdUncheck_Click(sender As System.Object, e As System.EventArgs) Handles cmdUncheck.Click, CheckNoneToolStripMenuItem.Click
 
         CheckUnCheckAllListViewItems(ListView1, False)
 
