@@ -1,0 +1,74 @@
+' Issue 6: the ClearView session (J21) through frmClearviewSession's own code, on the WebBrowser
+' stand-in against an in-process stand-in server with its own data; the settings (J20); the MFA
+' card (J22).
+Public Class ClearViewSessionTests
+    Implements IDisposable
+    Private ReadOnly msDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "garneren-cv-" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly moServer As StandInServer.Server
+
+    ' Mono's SendKeys sends only to the active window, which an X display has only under a window
+    ' manager: one is started once for the test run (it ends with the display).
+    Private Shared ReadOnly moWindowManager As Lazy(Of Process) = New Lazy(Of Process)(Function() Process.Start("openbox"))
+
+    Public Sub New()
+        If Not moWindowManager.IsValueCreated Then moWindowManager.Value.WaitForExit(1500)
+        IO.Directory.CreateDirectory(msDir)
+        db?.Close()
+        dbTransaltion?.Close()
+        gsDatabasePath = IO.Path.Combine(msDir, "data.db")
+        gsTransaltionDatabasePath = IO.Path.Combine(msDir, "translation.db")
+        Assert.True(VerifyDatabase())
+        ' A new server knows no session: every cookie the process kept from an earlier test is dead.
+        Dim sData As String = IO.Path.Combine(msDir, "data.xml")
+        IO.File.WriteAllText(sData, "<StandInData><User name='mgr7' password='p@ss 7' accountName='Ann Lee' userId='e77' displayName='mgr7@example.test'/>" &
+                             "<MfaCard><Cell row='7' code='70707070'/><Cell row='42' code='42424242'/></MfaCard><Store number='2403' name='Main St'/></StandInData>")
+        Dim iPort As Integer = 18400 + New Random().Next(500)
+        moServer = StandInServer.Server.Start(sData, iPort)
+        Environment.SetEnvironmentVariable("GARNEREN_WEB_SERVER", "http://127.0.0.1:" & iPort)
+        gsClearViewSUserName = "mgr7" : gsClearViewSPassword = "p@ss 7" : gsClearViewURL = "https://www.qssweb.com/clearview/mcdsso/mcdsso.aspx"
+        giSecondsToWaitForWebPage = 5
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        moServer.Stop()
+        db?.Close()
+        dbTransaltion?.Close()
+        IO.Directory.Delete(msDir, True)
+    End Sub
+
+    ''' <summary>"Go to ClearView Automatically" on a new session form, its keep-alive timer held
+    ''' until the sign-in is over, then one tick of it.</summary>
+    Private Shared Function GoInAuto() As frmClearviewSession
+        Dim f As New frmClearviewSession
+        f.Show()
+        f.TimerRefresh.Enabled = False
+        f.cmdGoInAuto.PerformClick()
+        f.TimerRefresh.Enabled = True
+        Wait(1.5)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub GoInAutoSignsInWithTheCodeOfTheRowAsked()
+        Assert.True(SaveMyMFA(7, "70707070") And SaveMyMFA(42, "42424242"))
+        Using f As frmClearviewSession = GoInAuto()
+            Assert.Equal("https://www.qssweb.com/clearview/inbox/inbox.aspx", f.WebBrowser1.Url.ToString)
+            Assert.Contains(f.lblMfaRow.Text, {"7", "42"})
+            Assert.Equal(GetMyMFA(CInt(f.lblMfaRow.Text)), f.lblMfaCode.Text)
+            Assert.Equal("Ann Lee", f.lblAccountName.Text)
+            Assert.Equal("e77", f.lblUserID.Text)
+            Assert.Equal("ClearView: Connected", GarneRen.My.MyProject.Forms.frmMain.lblClearviewSession.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AWrongCodeLeavesTheSessionSignedOut()
+        Assert.True(SaveMyMFA(7, "70707071") And SaveMyMFA(42, "42424243"))
+        Using f As frmClearviewSession = GoInAuto()
+            Assert.StartsWith("https://gas.mcd.com/nidp/app/mfa", f.WebBrowser1.Url.ToString)
+            Assert.True(f.GroupBoxEnterMFA.Visible)
+            Assert.Equal("N/A", f.lblSessionID.Text)
+            Assert.Equal("ClearView: Not Connected", GarneRen.My.MyProject.Forms.frmMain.lblClearviewSession.Text)
+        End Using
+    End Sub
+End Class
