@@ -86,12 +86,11 @@ Public Class frmMFA
 
         Try
             SetStatus("Building List...", Color.Yellow)
-            ' Resumes numbering after the loaded count, which LoadTheList writes to lblListCount.
-            ' For example, 37 rows loaded means rows 38 to 100 are written with "00000000". This
-            ' assumes the existing rows are numbered 1 to the count.
-            Dim lngCnt As Integer = CInt(lblListCount.Text) + 1
+            ' Writes "00000000" only to the rows from 1 to 100 that are missing, so a row deleted
+            ' anywhere comes back and the codes of the others are kept.
+            Dim lngCnt As Integer = 1
             For I As Integer = lngCnt To 100
-                If SaveMyMFA(I, "00000000") Then
+                If GetMyMFA(I) = "" AndAlso SaveMyMFA(I, "00000000") Then
                     My.Application.DoEvents()
                 End If
             Next I

@@ -71,4 +71,64 @@ Public Class ClearViewSessionTests
             Assert.Equal("ClearView: Not Connected", GarneRen.My.MyProject.Forms.frmMain.lblClearviewSession.Text)
         End Using
     End Sub
+
+    ''' <summary>Opens the settings dialog, lets fill act on it once shown, and saves.</summary>
+    Private Shared Sub SaveSettingsThrough(fill As Action(Of frmClearViewSettings))
+        Using f As New frmClearViewSettings
+            AddHandler f.Shown, Sub()
+                                    fill(f)
+                                    f.cmdSave.PerformClick()
+                                End Sub
+            f.LoadTheForm(Nothing)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreSavedEncryptedAndLoadedBack()
+        gbClearViewMultiUser = False
+        SaveSettingsThrough(Sub(f)
+                                f.cmdURL.PerformClick()
+                                f.txtUserName.Text = "mgr8" : f.txtPassword.Text = "pw é;8" : f.txtSupName.Text = "Martin-Syvanix"
+                            End Sub)
+        Assert.NotEqual("pw é;8", ReadIni("ClearView", "gsClearViewSPassword", ""))
+        gsClearViewURL = "" : gsClearViewSUserName = "" : gsClearViewSPassword = "" : gsClearViewSupName = ""
+        Assert.True(LoadProgramSettings())
+        Assert.Equal("https://www.qssweb.com/clearview/mcdsso/mcdsso.aspx|mgr8|pw é;8|Martin-Syvanix", String.Join("|", gsClearViewURL, gsClearViewSUserName, gsClearViewSPassword, gsClearViewSupName))
+
+        ' Multi-user: the defaults are the INI's; each user's own settings are kept apart.
+        SaveSettingsThrough(Sub(f)
+                                f.chkMultiUser.Checked = True
+                                f.txtUserName.Text = "mgr9" : f.txtPassword.Text = "pw9"
+                                f.cmdSetAsDefault.PerformClick()
+                                f.txtUserName.Text = "" : f.txtPassword.Text = ""
+                                f.cmdLoadFromDefaults.PerformClick()
+                            End Sub)
+        gsClearViewSUserName = "" : gsClearViewSPassword = ""
+        Assert.True(LoadProgramSettings())
+        Assert.True(gbClearViewMultiUser)
+        Assert.Equal("mgr9|pw9|Martin-Syvanix", String.Join("|", gsClearViewSUserName, gsClearViewSPassword, gsClearViewSupName))
+        gbClearViewMultiUser = False
+        Assert.True(SaveProgramSettings())
+    End Sub
+
+    <Fact>
+    Public Sub TheMfaCardIsToppedUpWithTheRowsThatAreMissing()
+        Using f As New frmMFAImport
+            Assert.Equal(100, f.ImportMyCard(String.Join(vbCrLf, Enumerable.Range(1, 100).Select(Function(i) i & " " & (10000000 + i)))))
+        End Using
+        Using f As New frmMFA
+            f.Show()
+            Assert.Equal(100, f.ListView1.Items.Count)
+            f.ListView1.Items(36).Selected = True
+            f.DeleteToolStripMenuItem.PerformClick()
+            Assert.Equal(99, f.ListView1.Items.Count)
+        End Using
+        Using f As New frmMFA
+            f.Show()
+            Assert.Equal(100, f.ListView1.Items.Count)
+            Assert.Equal("00000000", GetMyMFA(37))
+            Assert.Equal("10000100", GetMyMFA(100))
+            Assert.Equal("10000036", GetMyMFA(36))
+        End Using
+    End Sub
 End Class
