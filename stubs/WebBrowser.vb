@@ -212,7 +212,7 @@ Namespace Global.System.Windows.Forms
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             If moDocument IsNot Nothing Then
-                TextRenderer.DrawText(e.Graphics, moUrl.ToString & vbCrLf & vbCrLf & moDocument.Body.InnerText, Font, ClientRectangle, ForeColor, TextFormatFlags.WordBreak)
+                TextRenderer.DrawText(e.Graphics, moUrl.ToString & vbCrLf & vbCrLf & moDocument.Body.InnerText, Font, ClientRectangle, ForeColor, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
             End If
         End Sub
 
