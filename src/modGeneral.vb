@@ -172,12 +172,13 @@ Public Module modGeneral
 
     ''' <summary>
     ''' Writes sText to sPath, replacing the file when bOverwrite is set and appending otherwise.
-    ''' With "Export all files in ASCII" the accents are dropped and the file is plain ASCII.
+    ''' The text is written in the Windows ANSI code page (one byte a character, so Acomba's fixed
+    ''' columns hold); with "Export all files in ASCII" the accents are dropped and it is plain ASCII.
     ''' </summary>
     Public Function TextToFile(ByVal sText As String, ByVal sPath As String, ByVal bOverwrite As Boolean) As Boolean
         Dim zzRet As Boolean = False
         Try
-            Dim oEncoding As Encoding = Encoding.Default
+            Dim oEncoding As Encoding = Encoding.GetEncoding(1252)
             If gbExportInASCII Then
                 sText = RemoveAccents(sText)
                 oEncoding = Encoding.ASCII
