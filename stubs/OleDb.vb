@@ -98,7 +98,6 @@ Namespace Global.System.Data.OleDb
 
     Public Class OleDbParameter
         Public Property ParameterName As String
-        Public Property OleDbType As OleDbType
         Public Property Value As Object
     End Class
 
@@ -109,10 +108,9 @@ Namespace Global.System.Data.OleDb
             Add(p)
             Return p
         End Function
+        ' The value is bound as it comes (a Date as a Jet date), whatever type is named.
         Public Overloads Function Add(ByVal parameterName As String, ByVal oleDbType As OleDbType) As OleDbParameter
-            Dim p As New OleDbParameter With {.ParameterName = parameterName, .OleDbType = oleDbType}
-            Add(p)
-            Return p
+            Return AddWithValue(parameterName, Nothing)
         End Function
     End Class
 
