@@ -3,23 +3,7 @@ Imports System.IO.Compression
 ' Issue 3: the program's data functions on the Jet/ACE stand-in (stubs/OleDb.vb). Each test gets
 ' a new data.db and translation.db built by VerifyDatabase.
 Public Class DatabaseTests
-    Implements IDisposable
-    Private ReadOnly msDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "garneren-db-" & Guid.NewGuid.ToString("N"))
-
-    Public Sub New()
-        IO.Directory.CreateDirectory(msDir)
-        db?.Close()
-        dbTransaltion?.Close()
-        gsDatabasePath = IO.Path.Combine(msDir, "data.db")
-        gsTransaltionDatabasePath = IO.Path.Combine(msDir, "translation.db")
-        Assert.True(VerifyDatabase())
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        db?.Close()
-        dbTransaltion?.Close()
-        IO.Directory.Delete(msDir, True)
-    End Sub
+    Inherits NewDatabase
 
     Private Shared Function Columns(ByVal sTable As String) As DataColumnCollection
         Dim dt As New DataTable
