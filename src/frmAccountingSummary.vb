@@ -332,10 +332,7 @@ Public Class frmAccountingSummary
             Dim lCompanyID As Long = MakeZeroIfNull(cboCompany.SelectedItem.value, "")
             WriteToLog("Got Company ID: " & lCompanyID, True)
             If CompaniesToDataTable(myCompany, 0) = True Then
-                Dim moChartoOfAccounts As New ChartOfAccount_struc
-                moChartoOfAccounts.tblCompanies_ID = myCompany.Rows(0).Item("iD")
-                If GetMyChartOfAccounts(moChartoOfAccounts, True) = True Then
-                End If
+                Dim moChartoOfAccounts As ChartOfAccount_struc = moMyCompany.RelatingChartOfAccounts
                 ' add company table
                 Dim ds As New DataSet
                 ds.Tables.Add(myCompany)
@@ -345,6 +342,8 @@ Public Class frmAccountingSummary
                 ' The range passed to frmDateRange is the one given to the navigator, along with
                 ' the chart's deposit and donation settings.
                 If frmDateRange.LoadTheForm(dFrom, dTo, Me) = True Then
+                    lblFrom.Text = Format(dFrom, "yyyy-MM-dd")
+                    txtTo.Text = Format(dTo, "yyyy-MM-dd")
                     If frmClearViewNavigator.LoadTheForm(WhatToFetch_e.AccountingSummary, Me, ds, lCompanyID, dFrom, dTo, moChartoOfAccounts.MultipleDailyCashDeposits, False, moChartoOfAccounts.Donation_Check) = True Then
                         ' After a successful fetch the navigator is disposed and the list is
                         ' reloaded to show the new days.
@@ -721,9 +720,9 @@ Public Class frmAccountingSummary
 
     Private Sub ListView1_DoubleClick(sender As Object, e As EventArgs) Handles ListView1.DoubleClick
         If ListView1.SelectedItems.Count > 0 Then
-            ' Subitem 6 is Sales_Net. It goes to the deposits form together with the ID of the
-            ' first selected row.
-            Dim dValue As Double = MakeZeroIfNull(ListView1.SelectedItems.Item(0).SubItems.Item(6).Text, "")
+            ' Subitem 14 is Total (Sales_Total), the amount the deposits should reach. It goes to
+            ' the deposits form together with the ID of the first selected row.
+            Dim dValue As Double = MakeZeroIfNull(ListView1.SelectedItems.Item(0).SubItems.Item(14).Text, "")
             frmAccountingSummaryDeposits.LoadTheForm(MakeZeroIfNull(ListView1.SelectedItems.Item(0).Text, ""), dValue, Me)
         End If
     End Sub

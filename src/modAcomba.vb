@@ -381,7 +381,7 @@ Module modAcomba
                 BuildAccountingSummaryToAcomba = True
 
             Else
-                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Invoices)
+                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Deposits)
             End If
 
             'Acomba  Deposit1_Credit Here ^^^
@@ -543,7 +543,7 @@ Module modAcomba
                 BuildAccountingSummaryDeposits = True
 
             Else
-                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Invoices)
+                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Deposits)
             End If
 
             'Acomba  Deposit1_Debit Here ^^^
@@ -767,11 +767,11 @@ Module modAcomba
 
             End If
 
-            If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.MasterCard_Check Then
+            If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.MasterCard_Check_Mobile Then
                 Dim dDebit As Double
                 Dim dCredit As Double
                 Dim sAccount As String = ""
-                If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.MasterCard_Credit = "" Then
+                If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.MasterCard_Credit_Mobile = "" Then
                     dDebit = MyAccountingSummaryStructure.Sales_MasterCard_Mobile
                     dDebitTotal += dDebit
                     dCredit = 0
@@ -814,11 +814,11 @@ Module modAcomba
             End If
 
 
-            If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.Amex_Check Then
+            If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.Amex_Check_Mobile Then
                 Dim dDebit As Double
                 Dim dCredit As Double
                 Dim sAccount As String = ""
-                If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.Amex_Credit = "" Then
+                If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.Amex_Credit_Mobile = "" Then
                     dDebit = MyAccountingSummaryStructure.Sales_Amex_Mobile
                     dDebitTotal += dDebit
                     dCredit = 0
@@ -909,7 +909,7 @@ Module modAcomba
                 BuildAccountingSummaryDeposits2 = True
 
             Else
-                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Invoices)
+                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Deposits)
             End If
 
             'Acomba  Deposit1 Here ^^^
@@ -1063,7 +1063,7 @@ Module modAcomba
                 If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.PST_Credit = "" Then
                     dDebit = MyAccountingSummaryStructure.TVQ
                     dCredit = 0
-                    sAccount = MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.HST_Debit
+                    sAccount = MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.PST_Debit
                     dDebitTotal += dDebit
                 Else
                     dDebit = 0
@@ -1706,7 +1706,7 @@ Module modAcomba
                 End If
 
             Else
-                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Deposits)
+                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Invoices)
             End If
 
             ' The text is returned even when the totals do not match, but without the closing
@@ -1759,7 +1759,7 @@ Module modAcomba
                 End If
 
             Else
-                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Deposits)
+                DisplayMessageAboutNotBalancing(WhatsNotBalancing_enum.Invoices)
             End If
 
             sReturnedText = sReturn
