@@ -12,7 +12,7 @@ Public Class AccountingSummaryTests
         ' The preview calls Shell("notepad ..."): the stand-in in stubs/, on PATH as README's start
         ' command puts it.
         Dim sStubs As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs"))
-        Environment.SetEnvironmentVariable("PATH", sStubs & ":" & Environment.GetEnvironmentVariable("PATH"))
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(sStubs) Then Environment.SetEnvironmentVariable("PATH", sStubs & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
     Private Function NewCompany(sRef As String, iNumber As Integer, oChart As ChartOfAccount_struc) As Long
