@@ -3,26 +3,34 @@ Imports System.Drawing
 ' Issue 5: the Accounting Summary list, export to Acomba, mark, delete and deposits viewer, on days
 ' stored through the program's own Save functions.
 Public Class AccountingSummaryTests
-    Private ReadOnly msExport As String = IO.Path.Combine(IO.Path.GetTempPath(), "GarneRenSummary")
+    Implements IDisposable
+    Private ReadOnly msDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "garneren-summary-" & Guid.NewGuid.ToString("N"))
 
     Public Sub New()
-        VerifyDatabase()
+        IO.Directory.CreateDirectory(msDir)
+        db?.Close()
+        dbTransaltion?.Close()
+        gsDatabasePath = IO.Path.Combine(msDir, "data.db")
+        gsTransaltionDatabasePath = IO.Path.Combine(msDir, "translation.db")
+        Assert.True(VerifyDatabase())
         gsLangage = "English" : gdTolerence = 0.05
-        IO.Directory.CreateDirectory(msExport)
         ' The preview calls Shell("notepad ..."): the stand-in in stubs/, on PATH as README's start
         ' command puts it.
         Dim sStubs As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs"))
         If Not Environment.GetEnvironmentVariable("PATH").StartsWith(sStubs) Then Environment.SetEnvironmentVariable("PATH", sStubs & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
+    Public Sub Dispose() Implements IDisposable.Dispose
+        db?.Close()
+        dbTransaltion?.Close()
+        IO.Directory.Delete(msDir, True)
+    End Sub
+
     Private Function NewCompany(sRef As String, iNumber As Integer, oChart As ChartOfAccount_struc) As Long
-        DeleteMyRow("tblCompanies", GetIDFromSelectStatement("Select ID from tblCompanies Where Reference_Number = '" & sRef & "'"))
-        Dim oCompany As New Company_Struc With {.Company_Name = "Store " & sRef, .Reference_Number = sRef, .Unique_Number = iNumber, .Path_Export = msExport}
+        Dim oCompany As New Company_Struc With {.Company_Name = "Store " & sRef, .Reference_Number = sRef, .Unique_Number = iNumber, .Path_Export = msDir}
         Assert.True(SaveMyCompany(oCompany))
         oChart.tblCompanies_ID = oCompany.ID
         Assert.True(SaveMyChartOfAccounts(oChart))
-        IO.File.Delete(IO.Path.Combine(msExport, "GlImport." & iNumber & "01"))
-        IO.File.Delete(IO.Path.Combine(msExport, "GlImport." & iNumber & "02"))
         Return oCompany.ID
     End Function
 
@@ -99,7 +107,7 @@ Public Class AccountingSummaryTests
             Assert.Equal(Color.LightPink, Row(f, "2024-03-07").BackColor)
             Row(f, "2024-03-04").Selected = True : Row(f, "2024-03-05").Selected = True
             f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
-            Dim sFile As String = IO.File.ReadAllText(IO.Path.Combine(msExport, "GlImport.7102"))
+            Dim sFile As String = IO.File.ReadAllText(IO.Path.Combine(msDir, "GlImport.7102"))
             Assert.Equal(Text(
                 "Exportation pour 70001 - Store 70001",
                 "LGL7",
@@ -151,7 +159,7 @@ Public Class AccountingSummaryTests
                 "X  10000QCDeposit                       200.00         ",
                 "E240308Gift Card - 70002",
                 "X  12000QCGift cards                     30.00         ",
-                "X  10001QCDeposit                                 30.00"), IO.File.ReadAllText(IO.Path.Combine(msExport, "GlImport.7201")))
+                "X  10001QCDeposit                                 30.00"), IO.File.ReadAllText(IO.Path.Combine(msDir, "GlImport.7201")))
         End Using
     End Sub
 
