@@ -65,11 +65,10 @@ Public Class frmClearViewNavigator
                                                 End If
                                             End If
 
-                                            ' Donations are fetched for every saved summary
-                                            ' regardless of FetchMultipleDailyDeposits. Their
-                                            ' results, like the deposit results, do not affect the
-                                            ' return value.
-                                            If GetToDonationPage(lStoreID, dr("Entry_Date")) Then
+                                            ' Donations are fetched only when the caller asks
+                                            ' for them. Their results, like the deposit results,
+                                            ' do not affect the return value.
+                                            If FetchDonations AndAlso GetToDonationPage(lStoreID, dr("Entry_Date")) Then
                                                 If ExtractDonationsFromWebPage(ID) Then
                                                 End If
                                             End If
@@ -387,7 +386,7 @@ Public Class frmClearViewNavigator
                 dr = Nothing
 
                 dr.tblAccountingSummary_ID = tblAccountingSummary_ID
-                dr.SequenceNumber = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(1).OuterText)
+                dr.SequenceNumber = MakeZeroIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(1).OuterText)
                 dr.Cash = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(2).OuterText)
                 dr.ForeignCash = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(3).OuterText)
                 dr.Total = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(4).OuterText)

@@ -270,7 +270,7 @@ Public Class frmMartinSyvanixInvoice
                 Me.Cursor = Cursors.WaitCursor
                 WriteToLog("Opening Navigator", True)
 
-                If frmClearViewNavigator.LoadTheForm(WhatToFetch_e.Syvanix, Me, ds, iCompany_ID, dFrom, dTo, False, moMyCompany.RelatingChartOfAccounts.HST_Check, False) Then
+                If frmClearViewNavigator.LoadTheForm(WhatToFetch_e.Syvanix, Me, ds, iCompany_ID, dFrom, dTo, False, moMyCompany.RelatingChartOfAccounts.SyvanixHST_Check, False) Then
                     LoadTheList()
                 End If
             End If

@@ -189,7 +189,7 @@ Module modValidation
             If sText.ToUpper.Contains("JUIN") Or sText.ToUpper.Contains("JUN") Then NumbericMonthFromText = 6
             If sText.ToUpper.Contains("JUIL") Or sText.ToUpper.Contains("JUL") Then NumbericMonthFromText = 7
             If sText.ToUpper.Contains("AOÛT") Or sText.ToUpper.Contains("AUG") Then NumbericMonthFromText = 8
-            If sText.ToUpper.Contains("SEPT") Then NumbericMonthFromText = 9
+            If sText.ToUpper.Contains("SEP") Then NumbericMonthFromText = 9
             If sText.ToUpper.Contains("OCT") Then NumbericMonthFromText = 10
             If sText.ToUpper.Contains("NOV") Then NumbericMonthFromText = 11
             If sText.ToUpper.Contains("DÉC") Or sText.ToUpper.Contains("DEC") Then NumbericMonthFromText = 12
