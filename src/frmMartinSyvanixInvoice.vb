@@ -291,6 +291,7 @@ Public Class frmMartinSyvanixInvoice
             ID = MakeZeroIfNull(ListView1.SelectedItems(0).Text, "")
 
             If frmMartinSyvanixInvoiceDetails.LoadTheForm(ID, Me) Then
+                LoadTheList()
             End If
 
         End If
