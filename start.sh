@@ -2,13 +2,15 @@
 # Starts GarneRen with its stand-ins: builds the program and the stand-in web server
 # (stubs/StandInServer), starts the server in the background on 127.0.0.1, port $GARNEREN_PORT
 # (8090 unless set), with the data file stubs/StandInData.xml, points the program's WebBrowser at it
-# (GARNEREN_WEB_SERVER) and runs the program on $DISPLAY, or under xvfb-run when there is none.
+# (GARNEREN_WEB_SERVER), puts stubs/ (the notepad stand-in) on PATH and runs the program on $DISPLAY,
+# or under xvfb-run when there is none.
 # A window manager is started too (it exits at once where one runs already): Mono's SendKeys, which
 # the ClearView sign-in uses, reaches only the active window, and X has one only under a manager.
 set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build src >/dev/null
 dotnet build stubs/StandInServer >/dev/null
+export PATH="$PWD/stubs:$PATH"
 port="${GARNEREN_PORT:-8090}"
 mono stubs/StandInServer/bin/Debug/net48/StandInServer.exe stubs/StandInData.xml "$port" &
 server=$!

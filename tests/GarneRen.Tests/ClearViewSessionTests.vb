@@ -2,22 +2,16 @@
 ' stand-in against an in-process stand-in server with its own data; the settings (J20); the MFA
 ' card (J22).
 Public Class ClearViewSessionTests
+    Inherits NewDatabase
     Implements IDisposable
-    Private ReadOnly msDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "garneren-cv-" & Guid.NewGuid.ToString("N"))
     Private ReadOnly moServer As StandInServer.Server
 
     ' Mono's SendKeys sends only to the active window, which an X display has only under a window
     ' manager: one is started once for the test run (it ends with the display).
-    Private Shared ReadOnly moWindowManager As Lazy(Of Process) = New Lazy(Of Process)(Function() Process.Start("openbox"))
+    Private Shared ReadOnly moWindowManager As New Lazy(Of Process)(Function() Process.Start("openbox"))
 
     Public Sub New()
         If Not moWindowManager.IsValueCreated Then moWindowManager.Value.WaitForExit(1500)
-        IO.Directory.CreateDirectory(msDir)
-        db?.Close()
-        dbTransaltion?.Close()
-        gsDatabasePath = IO.Path.Combine(msDir, "data.db")
-        gsTransaltionDatabasePath = IO.Path.Combine(msDir, "translation.db")
-        Assert.True(VerifyDatabase())
         ' A new server knows no session: every cookie the process kept from an earlier test is dead.
         Dim sData As String = IO.Path.Combine(msDir, "data.xml")
         IO.File.WriteAllText(sData, "<StandInData><User name='mgr7' password='p@ss 7' accountName='Ann Lee' userId='e77' displayName='mgr7@example.test'/>" &
@@ -29,11 +23,9 @@ Public Class ClearViewSessionTests
         giSecondsToWaitForWebPage = 5
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Private Sub StopServer() Implements IDisposable.Dispose
         moServer.Stop()
-        db?.Close()
-        dbTransaltion?.Close()
-        IO.Directory.Delete(msDir, True)
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>"Go to ClearView Automatically" on a new session form, its keep-alive timer held
