@@ -198,21 +198,44 @@ Namespace Global.System.Windows.Forms
             Return "<html><head><title>Cannot display the page</title></head><body><h1>This page can't be displayed</h1><p>" & WebUtility.HtmlEncode(sMessage) & "</p></body></html>"
         End Function
 
-        ' Enter reaches the page: given to the element focused in the document, it submits its form.
+        ' Keys reach the page as a person's would: Tab and Shift+Tab move between its fields, buttons and
+        ' links, typed characters and Backspace edit the focused field, Enter submits the field's form
+        ' or clicks the focused button or link, Space ticks a box. Enter from SendKeys takes this path.
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
-            Return keyData = Keys.Enter OrElse MyBase.IsInputKey(keyData)
+            Return keyData = Keys.Enter OrElse keyData = Keys.Tab OrElse keyData = (Keys.Tab Or Keys.Shift) OrElse MyBase.IsInputKey(keyData)
         End Function
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             MyBase.OnKeyDown(e)
-            If e.KeyCode = Keys.Enter AndAlso moDocument IsNot Nothing Then moDocument.EnterPressed()
+            If moDocument Is Nothing Then Return
+            If e.KeyCode = Keys.Enter Then
+                moDocument.EnterPressed()
+            ElseIf e.KeyCode = Keys.Tab Then
+                moDocument.MoveFocus(e.Shift)
+            End If
+            Invalidate()
         End Sub
 
-        ' The page shows as its address and text.
+        Protected Overrides Function IsInputChar(charCode As Char) As Boolean
+            Return True
+        End Function
+
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            If moDocument IsNot Nothing Then moDocument.Type(e.KeyChar)
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            Focus()
+        End Sub
+
+        ' The page shows as its address and text, its fields as [value] and the focused one marked ">".
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             If moDocument IsNot Nothing Then
-                TextRenderer.DrawText(e.Graphics, moUrl.ToString & vbCrLf & vbCrLf & moDocument.Body.InnerText, Font, ClientRectangle, ForeColor, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
+                TextRenderer.DrawText(e.Graphics, moUrl.ToString & vbCrLf & vbCrLf & moDocument.ScreenText(), Font, ClientRectangle, ForeColor, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
             End If
         End Sub
 
@@ -296,14 +319,58 @@ Namespace Global.System.Windows.Forms
             moFocused = oNode
         End Sub
 
-        ''' <summary>Enter in a focused field submits its form, through its first submit button.</summary>
+        ''' <summary>Enter in a focused field submits its form, through its first submit button; on a
+        ''' button or link it clicks.</summary>
         Friend Sub EnterPressed()
-            If moFocused Is Nothing OrElse moFocused.Name <> "input" Then Return
+            If moFocused Is Nothing Then Return
+            If moFocused.Name <> "input" OrElse IsSubmitButton(moFocused) Then
+                Call New HtmlElement(Me, moFocused).InvokeMember("click")
+                Return
+            End If
             Dim oForm As Hap.HtmlNode = moFocused.Ancestors("form").FirstOrDefault()
             If oForm Is Nothing Then Return
             Dim oButton As Hap.HtmlNode = oForm.Descendants().FirstOrDefault(Function(n) IsSubmitButton(n))
             Submit(oForm, oButton)
         End Sub
+
+        Private Shared Function IsField(n As Hap.HtmlNode) As Boolean
+            Return (n.Name = "input" AndAlso Attr(n, "type").ToLowerInvariant() <> "hidden") OrElse n.Name = "button" OrElse (n.Name = "a" AndAlso Attr(n, "href") <> "")
+        End Function
+
+        Friend Sub MoveFocus(bBack As Boolean)
+            Dim aFields = Dom.DocumentNode.Descendants().Where(Function(n) IsField(n)).ToList()
+            If bBack Then aFields.Reverse()
+            If aFields.Count > 0 Then moFocused = aFields((aFields.IndexOf(moFocused) + 1) Mod aFields.Count)
+        End Sub
+
+        Friend Sub Type(c As Char)
+            If moFocused Is Nothing OrElse moFocused.Name <> "input" OrElse IsSubmitButton(moFocused) Then Return
+            Dim oField As New HtmlElement(Me, moFocused)
+            Dim sValue As String = oField.GetAttribute("value")
+            If Attr(moFocused, "type").ToLowerInvariant() = "checkbox" Then
+                If c = " "c Then oField.InvokeMember("click")
+            ElseIf c = ChrW(8) Then
+                If sValue <> "" Then oField.SetAttribute("value", sValue.Substring(0, sValue.Length - 1))
+            ElseIf Not Char.IsControl(c) Then
+                oField.SetAttribute("value", sValue & c)
+            End If
+        End Sub
+
+        ''' <summary>The body's text with its fields shown, for the screen.</summary>
+        Friend Function ScreenText() As String
+            Dim oBody As Hap.HtmlNode = Dom.DocumentNode.SelectSingleNode("//body")
+            Dim sb As New StringBuilder
+            HtmlElement.AddText(oBody, sb, True, Function(n)
+                                                    Dim sType As String = Attr(n, "type").ToLowerInvariant()
+                                                    Dim sMark As String = If(n Is moFocused, ">", "")
+                                                    If n.Name = "a" Then Return If(n Is moFocused, ">", Nothing)
+                                                    If sType = "hidden" Then Return ""
+                                                    If sType = "checkbox" Then Return sMark & If(n.Attributes("checked") Is Nothing, "[ ]", "[x]")
+                                                    If IsSubmitButton(n) OrElse n.Name = "button" Then Return sMark & "[ " & If(Attr(n, "value") = "", HtmlElement.TextOf(n), Attr(n, "value")) & " ]"
+                                                    Return sMark & "[" & If(sType = "password", New String("*"c, Attr(n, "value").Length), Attr(n, "value")) & "]"
+                                                End Function)
+            Return HtmlElement.Lines(sb)
+        End Function
 
         Friend Shared Function IsSubmitButton(n As Hap.HtmlNode) As Boolean
             Dim sType As String = n.GetAttributeValue("type", "").ToLowerInvariant()
@@ -457,23 +524,32 @@ Namespace Global.System.Windows.Forms
         ''' <summary>Text with runs of white space made one space, blocks on their own lines, trimmed.</summary>
         Friend Shared Function TextOf(oNode As Hap.HtmlNode) As String
             Dim sb As New StringBuilder
-            AddText(oNode, sb, True)
-            Dim aLines = sb.ToString().Split(ChrW(10)).Select(Function(s) s.Trim()).Where(Function(s) s <> "")
-            Dim sText As String = String.Join(vbCrLf, aLines)
+            AddText(oNode, sb, True, Nothing)
+            Dim sText As String = Lines(sb)
             Return If(sText = "", Nothing, sText)
         End Function
 
-        Private Shared Sub AddText(n As Hap.HtmlNode, sb As StringBuilder, bTop As Boolean)
+        Friend Shared Function Lines(sb As StringBuilder) As String
+            Return String.Join(vbCrLf, sb.ToString().Split(ChrW(10)).Select(Function(s) s.Trim()).Where(Function(s) s <> ""))
+        End Function
+
+        ''' <summary>Appends the node's text; fnField, when given, shows form fields (Nothing: as text).</summary>
+        Friend Shared Sub AddText(n As Hap.HtmlNode, sb As StringBuilder, bTop As Boolean, fnField As Func(Of Hap.HtmlNode, String))
             Select Case n.NodeType
                 Case Hap.HtmlNodeType.Text
                     sb.Append(Regex.Replace(WebUtility.HtmlDecode(n.InnerHtml), "\s+", " "))
                 Case Hap.HtmlNodeType.Element, Hap.HtmlNodeType.Document
                     If Not bTop AndAlso (n.Name = "script" OrElse n.Name = "style" OrElse n.Name = "head") Then Return
                     If n.Name = "br" Then sb.Append(ChrW(10)) : Return
+                    If fnField IsNot Nothing AndAlso (n.Name = "input" OrElse n.Name = "button" OrElse n.Name = "a") Then
+                        Dim sField As String = fnField(n)
+                        If n.Name <> "a" Then sb.Append(" " & sField & " ") : Return
+                        sb.Append(sField)
+                    End If
                     Dim bBlock As Boolean = msBlocks.Contains(n.Name)
                     If bBlock Then sb.Append(ChrW(10))
                     For Each c As Hap.HtmlNode In n.ChildNodes
-                        AddText(c, sb, False)
+                        AddText(c, sb, False, fnField)
                     Next
                     If bBlock Then sb.Append(ChrW(10))
                     If n.Name = "td" OrElse n.Name = "th" Then sb.Append(" ")
