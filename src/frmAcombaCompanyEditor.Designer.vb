@@ -182,7 +182,6 @@ Partial Class frmAcombaCompanyEditor
         '
         Me.GroupBox1.Controls.Add(Me.txtAccountNumber)
         Me.GroupBox1.Controls.Add(Me.Label4)
-        Me.GroupBox1.Enabled = False
         Me.GroupBox1.Location = New System.Drawing.Point(496, 17)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(478, 154)
@@ -242,7 +241,7 @@ Partial Class frmAcombaCompanyEditor
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.cmdCancel
-        Me.ClientSize = New System.Drawing.Size(414, 219)
+        Me.ClientSize = New System.Drawing.Size(990, 219)
         Me.Controls.Add(Me.txtReferenceNumber)
         Me.Controls.Add(Me.Label_Reference)
         Me.Controls.Add(Me.lblUniqueIdentifierExample)

@@ -172,7 +172,8 @@ Public Class frmTransfers
                     'dont use blank lines like line 1
                     Dim MySourceTargetName As String = MySourceRow.Cells(4).Value.ToString
                     ' Each restaurant tab's first control must be its grid. If no tab text
-                    ' matches, the grid found for the previous row is kept.
+                    ' matches, no grid is found and the row fails.
+                    MyTargetGrid = Nothing
                     For Each MyTabPage As TabPage In TabControl1.TabPages
                         If MyTabPage.Text = MySourceTargetName Then
                             MyTargetGrid = MyTabPage.Controls(0)
@@ -191,13 +192,13 @@ Public Class frmTransfers
             ' pass only acts on "To: " rows, so the credit rows added here and the "From: " rows
             ' it writes into other tabs are never posted twice.
             For Each MyTabPage As TabPage In TabControl1.TabPages
-                If MyTabPage.Text <> "RawData" Then
+                If MyTabPage.Name <> "RawData" Then
                     MyTargetGrid = MyTabPage.Controls(0)
                     AddFoodCreditsToMyGrid(MyTargetGrid, MyTabPage.Text)
                 End If
             Next
             For Each MyTabPage As TabPage In TabControl1.TabPages
-                If MyTabPage.Text <> "RawData" Then
+                If MyTabPage.Name <> "RawData" Then
                     MyTargetGrid = MyTabPage.Controls(0)
                     AddTheCreditsToMyGrid(MyTargetGrid, MyTabPage.Text)
                 End If
@@ -304,11 +305,11 @@ ExitMe:
                     Dim sAmount As String = (FormatNumber(dAmount, 2, GroupDigits:=TriState.True))
                     'THIS IS TO THE REST AURANT
                     If sItem.Contains("To: ") = True Then
-                        ' The receiver's identifier is the description with the "To: " prefix
-                        ' removed. It locates the receiver's tab.
+                        ' The receiver's company name is the description with the "To: " prefix
+                        ' removed. Its account locates the receiver's tab.
                         Dim sNewAcombaIdentifier As String = MyTargetGrid.Rows(c).Cells(1).Value.ToString.Replace("To: ", "")
                         Dim sNewAcombaAccount As String = AcombaCompanyInfo(ColName_AcombaCompany.Identifier, sNewAcombaIdentifier, ColName_AcombaCompany.AccountNumber)
-                        Dim sMyAccountNumber As String = AcombaCompanyInfo(ColName_AcombaCompany.Identifier, sNewAcombaIdentifier, ColName_AcombaCompany.AccountNumber)
+                        Dim sMyAccountNumber As String = AcombaCompanyInfo(ColName_AcombaCompany.CompanyName, sNewAcombaIdentifier, ColName_AcombaCompany.AccountNumber)
                         Dim sMyCompany As String = AcombaCompanyInfo(ColName_AcombaCompany.Identifier, sFromAccount, ColName_AcombaCompany.CompanyName)
                         Dim MyTabGrid As DataGridView =
                             DataGriViewFromAccountNumber(TabControl1, sMyAccountNumber)
@@ -387,6 +388,7 @@ ExitMe:
                                 dt.Rows.Add(dr)
                             Next
                             ds.Tables.Add(dt)
+                            GenerateAcombaFile(dt, AcombaCompanyInfo(ColName_AcombaCompany.CompanyName, dgv.Name, ColName_AcombaCompany.ExportPath) & "\" & ReturnAcombaGlFileName(AcombaGlFiles_e.Journal) & "." & ReturnAcombaGlFileExtension(AcombaGlFiles_e.Journal), "Transfers", Now)
                         End If
                     Next
                 Next

@@ -2043,13 +2043,13 @@ Public Module modDataInAndOut
             Dim sSQL As String = ""
             If bAddNewRecord Then
                 sSQL &= " INSERT INTO tblCompanies "
-                ' Credit_Account and Gift_Card_Account are read by GetMyCompany but not written
-                ' here. The chart of accounts is saved separately.
-                sSQL &= "  ([Company_Name], [Unique_Number], [Reference_Number], [Clearview_Name], [Path_Import], [Path_Export] )"
-                sSQL &= " VALUES (@Company_Name, @Unique_Number, @Reference_Number, @Clearview_Name, @Path_Import, @Path_Export) "
+                ' Gift_Card_Account is read by GetMyCompany but not written here. The chart of
+                ' accounts is saved separately.
+                sSQL &= "  ([Company_Name], [Unique_Number], [Reference_Number], [Clearview_Name], [Path_Import], [Path_Export], [Credit_Account] )"
+                sSQL &= " VALUES (@Company_Name, @Unique_Number, @Reference_Number, @Clearview_Name, @Path_Import, @Path_Export, @Credit_Account) "
             Else
                 sSQL &= " UPDATE tblCompanies SET "
-                sSQL &= " [Company_Name] = @Company_Name, [Unique_Number] = @Unique_Number, [Reference_Number] = @Reference_Number, [Clearview_Name] = @Clearview_Name, [Path_Import] = @Path_Import, [Path_Export] = @Path_Export "
+                sSQL &= " [Company_Name] = @Company_Name, [Unique_Number] = @Unique_Number, [Reference_Number] = @Reference_Number, [Clearview_Name] = @Clearview_Name, [Path_Import] = @Path_Import, [Path_Export] = @Path_Export, [Credit_Account] = @Credit_Account "
                 sSQL &= " WHERE [ID]  =  " & MyCompany.ID & "  "
             End If
 
@@ -2060,6 +2060,7 @@ Public Module modDataInAndOut
             cmdDB.Parameters.AddWithValue("@Clearview_Name", ObjectToString(MyCompany.Clearview_Name))
             cmdDB.Parameters.AddWithValue("@Path_Import", ObjectToString(MyCompany.Path_Import))
             cmdDB.Parameters.AddWithValue("@Path_Export", ObjectToString(MyCompany.Path_Export))
+            cmdDB.Parameters.AddWithValue("@Credit_Account", ObjectToString(MyCompany.Credit_Account))
             cmdDB.ExecuteNonQuery()
 
             If bAddNewRecord Then
