@@ -1,0 +1,142 @@
+Imports System.IO
+Imports System.IO.Compression
+Imports System.Reflection
+Imports System.Drawing
+
+Public Class TransfersTests
+    Private Shared ReadOnly msDir As String = Path.Combine(Path.GetTempPath, "GarneRenTransfers")
+    Private Shared ReadOnly maRows As String()() = {
+        New String() {"Date", "Transfer", "Item", "Quantity", "Send Store", "Receive Store", "Unit", "Amount"},
+        New String() {"2024-01-05", "T1", "Buns", "10", "2403 - Main St", "Oak Ave", "case", "100"},
+        New String() {"2024-01-05", "T2", "Cups", "5", "2404 - Oak Ave", "Main St", "case", "40"},
+        New String() {"2024-01-05", "T3", "Lids", "2", "2403 - Main St", "Elm Rd", "case", "25.5"},
+        New String() {"2024-01-06", "T4", "Buns", "1", "2403 - Main St", "Oak Ave", "case", "10"}}
+
+    ' Three companies whose Company_Name and Clearview_Name differ, in a database of their own.
+    Private Shared Sub WithCompanies(Test As Action)
+        Dim sSaved As String = gsDatabasePath
+        If db IsNot Nothing Then db.Close()
+        db = Nothing
+        If Directory.Exists(msDir) Then Directory.Delete(msDir, True)
+        Directory.CreateDirectory(msDir)
+        gsDatabasePath = Path.Combine(msDir, "data.db")
+        Try
+            Assert.True(CreateDatabase() AndAlso ConnectToDatabase(db) AndAlso VerifyDatabase())
+            For Each c In {"1|2403|Main St|1101", "2|2404|Oak Ave|1102", "3|2405|Elm Rd|1103"}
+                Dim a As String() = c.Split("|"c)
+                Dim oRec As New Company_Struc With {.Unique_Number = a(0), .Reference_Number = a(1), .Company_Name = a(2),
+                    .Clearview_Name = a(1) & " - " & a(2), .Credit_Account = a(3), .Path_Export = Directory.CreateDirectory(Path.Combine(msDir, a(1))).FullName}
+                Assert.True(SaveMyCompany(oRec))
+            Next
+            Test()
+        Finally
+            db.Close()
+            db = Nothing
+            gsDatabasePath = sSaved
+        End Try
+    End Sub
+
+    Private Shared Function MakeXlsx() As String
+        Dim sFile As String = Path.Combine(msDir, "transfers.xlsx")
+        Const R As String = "http://schemas.openxmlformats.org/"
+        Using z As New ZipArchive(File.Create(sFile), ZipArchiveMode.Create)
+            Dim Put = Sub(sName As String, sXml As String)
+                          Using w As New StreamWriter(z.CreateEntry(sName).Open)
+                              w.Write(sXml)
+                          End Using
+                      End Sub
+            Put("[Content_Types].xml", "<Types xmlns=""" & R & "package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>")
+            Put("_rels/.rels", "<Relationships xmlns=""" & R & "package/2006/relationships""><Relationship Id=""r1"" Type=""" & R & "officeDocument/2006/relationships/officeDocument"" Target=""xl/workbook.xml""/></Relationships>")
+            Put("xl/workbook.xml", "<workbook xmlns=""" & R & "spreadsheetml/2006/main"" xmlns:r=""" & R & "officeDocument/2006/relationships""><sheets><sheet name=""Sheet1"" sheetId=""1"" r:id=""r1""/></sheets></workbook>")
+            Put("xl/_rels/workbook.xml.rels", "<Relationships xmlns=""" & R & "package/2006/relationships""><Relationship Id=""r1"" Type=""" & R & "officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>")
+            Put("xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & R & "spreadsheetml/2006/main""><sheetData>" & String.Concat(maRows.Select(Function(aRow, i) "<row r=""" & (i + 1) & """>" &
+                String.Concat(aRow.Select(Function(s, k) If(i > 0 And k = 7, "<c><v>" & s & "</v></c>", "<c t=""inlineStr""><is><t>" & s & "</t></is></c>"))) & "</row>")) & "</sheetData></worksheet>")
+        End Using
+        Return sFile
+    End Function
+
+    Private Shared Function MakeWebPage() As String
+        Dim sFile As String = Path.Combine(msDir, "transfers.htm")
+        File.WriteAllText(sFile, "<html><head><title>Transfers</title></head><body><table>" & String.Concat(maRows.Select(Function(aRow, i) "<tr>" &
+            String.Concat(aRow.Select(Function(s) If(i = 0, "<th>" & s & "</th>", "<td>" & s & "</td>"))) & "</tr>")) & "</table></body></html>")
+        Return sFile
+    End Function
+
+    ' cmdFile_Click after its file dialog: load the sheet, one tab per restaurant, the transfers.
+    Private Shared Sub LoadTransfers(f As frmTransfers, sFile As String, bWeb As Boolean)
+        f.Show()
+        f.txtTargetAcombaNumber.Text = "5000"
+        f.rbWebFile.Checked = bWeb
+        f.txtFile.Text = sFile
+        GetType(frmTransfers).GetMethod("LoadSheetForTransfers", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        Assert.True(AddMyRestaurantTabs(f.TabControl1))
+        GetType(frmTransfers).GetMethod("MakeTransfers", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+    End Sub
+
+    Private Shared Function TabLines(f As frmTransfers, sTab As String) As String
+        Dim g As DataGridView = f.TabControl1.TabPages.Cast(Of TabPage).Single(Function(p) p.Text = sTab).Controls(0)
+        Return String.Join(";", g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))))
+    End Function
+
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub TransfersGiveEachRestaurantItsLines(bWeb As Boolean)
+        WithCompanies(Sub()
+                          Using f As New frmTransfers
+                              LoadTransfers(f, If(bWeb, MakeWebPage(), MakeXlsx()), bWeb)
+                              Assert.Equal(4, f.dgTransfers.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                              Assert.Equal("1103|To: Elm Rd|25.50|;1102|To: Oak Ave|110.00|;5000|||25.50;5000|||110.00;1102|From: 2404 - Oak Ave||40.00;5000||40.00|", TabLines(f, "2403 - Main St"))
+                              Assert.Equal("1101|To: Main St|40.00|;5000|||40.00;1101|From: 2403 - Main St||110.00;5000||110.00|", TabLines(f, "2404 - Oak Ave"))
+                              Assert.Equal("1101|From: 2403 - Main St||25.50;5000||25.50|", TabLines(f, "2405 - Elm Rd"))
+                          End Using
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesEachRestaurantsJournal()
+        WithCompanies(Sub()
+                          Using f As New frmTransfers
+                              LoadTransfers(f, MakeXlsx(), False)
+                              f.cmdExport.PerformClick()
+                          End Using
+                          Dim aLines As String() = File.ReadAllLines(Path.Combine(msDir, "2405", "Journal.001"))
+                          Assert.Equal({"Transfers", "LGL7", "E" & Format(Now, "yyMMdd") & "Transfers",
+                                        "X   1101" & "From: 2403 - Main St".PadRight(30) & Space(9) & "25.50".PadLeft(9),
+                                        "X   5000" & Space(30) & "25.50".PadLeft(9) & Space(9)}, aLines)
+                          Assert.Equal(6, File.ReadAllLines(Path.Combine(msDir, "2403", "Journal.001")).Count(Function(s) s.StartsWith("X")))
+                          Assert.Equal(4, File.ReadAllLines(Path.Combine(msDir, "2404", "Journal.001")).Count(Function(s) s.StartsWith("X")))
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LabourEditorCountsHoursAndRefusesAnEmptyField()
+        ' The runner shadow-copies GarneRen; the build put Data\AcombaAccounts.xml beside the original.
+        gsAcombaAccountsXmlPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "AcombaAccounts.xml")
+        Dim ed As frmLabourAdjustmentsEditor = GarneRen.My.MyProject.Forms.frmLabourAdjustmentsEditor
+        Dim sHours As String = "", bRefused As Boolean = False
+        Using f As New frmLabourAdjustments, t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   If Not ed.Visible Then Return
+                                   t.Stop()
+                                   ed.cboChargeTo.SelectedIndex = 0
+                                   ed.cboFrom.SelectedIndex = 1
+                                   ed.dpFrom.Value = #2024-01-05 09:00#
+                                   ed.dpTo.Value = #2024-01-05 10:30#
+                                   sHours = ed.txtHours.Text
+                                   ed.txtCost.Text = "30.00"
+                                   ed.cmdSave.PerformClick()
+                                   bRefused = ed.Visible AndAlso ed.cboEmployee.BackColor = Color.LightPink
+                                   ed.cboEmployee.Text = "Ann"
+                                   ed.cmdSave.PerformClick()
+                               End Sub
+            f.Show()
+            t.Start()
+            f.cmdNew.PerformClick()
+            Assert.Equal("1.50", sHours)
+            Assert.True(bRefused)
+            Assert.Equal({"Main St", "Oak Ave", "Ann", "1.50", "30.00", "2024-01-05 09:00:00", "2024-01-05 10:30:00"},
+                         f.ListView1.Items.Cast(Of ListViewItem).Single.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
+        End Using
+    End Sub
+End Class
