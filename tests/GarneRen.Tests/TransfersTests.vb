@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Drawing
 
 Public Class TransfersTests
-    Private Shared ReadOnly msDir As String = Path.Combine(Path.GetTempPath, "GarneRenTransfers")
+    Inherits NewDatabase
     Private Shared ReadOnly maRows As String()() = {
         New String() {"Date", "Transfer", "Item", "Quantity", "Send Store", "Receive Store", "Unit", "Amount"},
         New String() {"2024-01-05", "T1", "Buns", "10", "2403 - Main St", "Oak Ave", "case", "100"},
@@ -12,31 +12,17 @@ Public Class TransfersTests
         New String() {"2024-01-05", "T3", "Lids", "2", "2403 - Main St", "Elm Rd", "case", "25.5"},
         New String() {"2024-01-06", "T4", "Buns", "1", "2403 - Main St", "Oak Ave", "case", "10"}}
 
-    ' Three companies whose Company_Name and Clearview_Name differ, in a database of their own.
-    Private Shared Sub WithCompanies(Test As Action)
-        Dim sSaved As String = gsDatabasePath
-        If db IsNot Nothing Then db.Close()
-        db = Nothing
-        If Directory.Exists(msDir) Then Directory.Delete(msDir, True)
-        Directory.CreateDirectory(msDir)
-        gsDatabasePath = Path.Combine(msDir, "data.db")
-        Try
-            Assert.True(CreateDatabase() AndAlso ConnectToDatabase(db) AndAlso VerifyDatabase())
-            For Each c In {"1|2403|Main St|1101", "2|2404|Oak Ave|1102", "3|2405|Elm Rd|1103"}
-                Dim a As String() = c.Split("|"c)
-                Dim oRec As New Company_Struc With {.Unique_Number = a(0), .Reference_Number = a(1), .Company_Name = a(2),
-                    .Clearview_Name = a(1) & " - " & a(2), .Credit_Account = a(3), .Path_Export = Directory.CreateDirectory(Path.Combine(msDir, a(1))).FullName}
-                Assert.True(SaveMyCompany(oRec))
-            Next
-            Test()
-        Finally
-            db.Close()
-            db = Nothing
-            gsDatabasePath = sSaved
-        End Try
+    ' Three companies whose Company_Name and Clearview_Name differ, each with its export folder.
+    Private Sub AddCompanies()
+        For Each c In {"1|2403|Main St|1101", "2|2404|Oak Ave|1102", "3|2405|Elm Rd|1103"}
+            Dim a As String() = c.Split("|"c)
+            Dim oRec As New Company_Struc With {.Unique_Number = a(0), .Reference_Number = a(1), .Company_Name = a(2),
+                .Clearview_Name = a(1) & " - " & a(2), .Credit_Account = a(3), .Path_Export = Directory.CreateDirectory(Path.Combine(msDir, a(1))).FullName}
+            Assert.True(SaveMyCompany(oRec))
+        Next
     End Sub
 
-    Private Shared Function MakeXlsx() As String
+    Private Function MakeXlsx() As String
         Dim sFile As String = Path.Combine(msDir, "transfers.xlsx")
         Const R As String = "http://schemas.openxmlformats.org/"
         Using z As New ZipArchive(File.Create(sFile), ZipArchiveMode.Create)
@@ -55,7 +41,7 @@ Public Class TransfersTests
         Return sFile
     End Function
 
-    Private Shared Function MakeWebPage() As String
+    Private Function MakeWebPage() As String
         Dim sFile As String = Path.Combine(msDir, "transfers.htm")
         File.WriteAllText(sFile, "<html><head><title>Transfers</title></head><body><table>" & String.Concat(maRows.Select(Function(aRow, i) "<tr>" &
             String.Concat(aRow.Select(Function(s) If(i = 0, "<th>" & s & "</th>", "<td>" & s & "</td>"))) & "</tr>")) & "</table></body></html>")
@@ -63,7 +49,8 @@ Public Class TransfersTests
     End Function
 
     ' cmdFile_Click after its file dialog: load the sheet, one tab per restaurant, the transfers.
-    Private Shared Sub LoadTransfers(f As frmTransfers, sFile As String, bWeb As Boolean)
+    Private Sub LoadTransfers(f As frmTransfers, sFile As String, bWeb As Boolean)
+        AddCompanies()
         f.Show()
         f.txtTargetAcombaNumber.Text = "5000"
         f.rbWebFile.Checked = bWeb
@@ -82,31 +69,26 @@ Public Class TransfersTests
     <InlineData(False)>
     <InlineData(True)>
     Public Sub TransfersGiveEachRestaurantItsLines(bWeb As Boolean)
-        WithCompanies(Sub()
-                          Using f As New frmTransfers
-                              LoadTransfers(f, If(bWeb, MakeWebPage(), MakeXlsx()), bWeb)
-                              Assert.Equal(4, f.dgTransfers.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
-                              Assert.Equal("1103|To: Elm Rd|25.50|;1102|To: Oak Ave|110.00|;5000|||25.50;5000|||110.00;1102|From: 2404 - Oak Ave||40.00;5000||40.00|", TabLines(f, "2403 - Main St"))
-                              Assert.Equal("1101|To: Main St|40.00|;5000|||40.00;1101|From: 2403 - Main St||110.00;5000||110.00|", TabLines(f, "2404 - Oak Ave"))
-                              Assert.Equal("1101|From: 2403 - Main St||25.50;5000||25.50|", TabLines(f, "2405 - Elm Rd"))
-                          End Using
-                      End Sub)
+        Using f As New frmTransfers
+            LoadTransfers(f, If(bWeb, MakeWebPage(), MakeXlsx()), bWeb)
+            Assert.Equal(4, f.dgTransfers.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Assert.Equal("1103|To: Elm Rd|25.50|;1102|To: Oak Ave|110.00|;5000|||25.50;5000|||110.00;1102|From: 2404 - Oak Ave||40.00;5000||40.00|", TabLines(f, "2403 - Main St"))
+            Assert.Equal("1101|To: Main St|40.00|;5000|||40.00;1101|From: 2403 - Main St||110.00;5000||110.00|", TabLines(f, "2404 - Oak Ave"))
+            Assert.Equal("1101|From: 2403 - Main St||25.50;5000||25.50|", TabLines(f, "2405 - Elm Rd"))
+        End Using
     End Sub
 
     <Fact>
     Public Sub ExportWritesEachRestaurantsJournal()
-        WithCompanies(Sub()
-                          Using f As New frmTransfers
-                              LoadTransfers(f, MakeXlsx(), False)
-                              f.cmdExport.PerformClick()
-                          End Using
-                          Dim aLines As String() = File.ReadAllLines(Path.Combine(msDir, "2405", "Journal.001"))
-                          Assert.Equal({"Transfers", "LGL7", "E" & Format(Now, "yyMMdd") & "Transfers",
-                                        "X   1101" & "From: 2403 - Main St".PadRight(30) & Space(9) & "25.50".PadLeft(9),
-                                        "X   5000" & Space(30) & "25.50".PadLeft(9) & Space(9)}, aLines)
-                          Assert.Equal(6, File.ReadAllLines(Path.Combine(msDir, "2403", "Journal.001")).Count(Function(s) s.StartsWith("X")))
-                          Assert.Equal(4, File.ReadAllLines(Path.Combine(msDir, "2404", "Journal.001")).Count(Function(s) s.StartsWith("X")))
-                      End Sub)
+        Using f As New frmTransfers
+            LoadTransfers(f, MakeXlsx(), False)
+            f.cmdExport.PerformClick()
+        End Using
+        Assert.Equal({"Transfers", "LGL7", "E" & Format(Now, "yyMMdd") & "Transfers",
+                      "X   1101" & "From: 2403 - Main St".PadRight(30) & Space(9) & "25.50".PadLeft(9),
+                      "X   5000" & Space(30) & "25.50".PadLeft(9) & Space(9)}, File.ReadAllLines(Path.Combine(msDir, "2405", "Journal.001")))
+        Assert.Equal(6, File.ReadAllLines(Path.Combine(msDir, "2403", "Journal.001")).Count(Function(s) s.StartsWith("X")))
+        Assert.Equal(4, File.ReadAllLines(Path.Combine(msDir, "2404", "Journal.001")).Count(Function(s) s.StartsWith("X")))
     End Sub
 
     <Fact>
