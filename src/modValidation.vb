@@ -108,9 +108,9 @@ Module modValidation
             If smonthName.Contains("JAN") Then MonthNumberFromText = 1
             If smonthName.Contains("FE") Then MonthNumberFromText = 2
             If smonthName.Contains("MAR") Then MonthNumberFromText = 3
-            If smonthName.Contains("RIL") Then MonthNumberFromText = 4
+            If smonthName.Contains("APR") Or smonthName.Contains("AVR") Then MonthNumberFromText = 4
             If smonthName.Contains("MAI") Or smonthName.Contains("MAY") Then MonthNumberFromText = 5
-            If smonthName.Contains("UIN") Or smonthName.Contains("UNE") Then MonthNumberFromText = 6
+            If smonthName.Contains("UIN") Or smonthName.Contains("JUN") Then MonthNumberFromText = 6
             If smonthName.Contains("JUIL") Or smonthName.Contains("JUL") Then MonthNumberFromText = 7
             If smonthName.Contains("AO") Or smonthName.Contains("AUG") Then MonthNumberFromText = 8
             If smonthName.Contains("SEP") Then MonthNumberFromText = 9

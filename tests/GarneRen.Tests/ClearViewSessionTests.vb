@@ -11,17 +11,23 @@ Public Class ClearViewSessionTests
     Private Shared ReadOnly moWindowManager As New Lazy(Of Process)(Function() Process.Start("openbox"))
 
     Public Sub New()
-        If Not moWindowManager.IsValueCreated Then moWindowManager.Value.WaitForExit(1500)
+        moServer = StartServer(msDir, "<Store number='2403' name='Main St'/>")
+    End Sub
+
+    ''' <summary>A new stand-in server on a free port with its data file in sDir (the user mgr7, MFA
+    ''' rows 7 and 42, then sData); the program's WebBrowser and ClearView settings point at it.</summary>
+    Friend Shared Function StartServer(sDir As String, sData As String) As StandInServer.Server
         ' A new server knows no session: every cookie the process kept from an earlier test is dead.
-        Dim sData As String = IO.Path.Combine(msDir, "data.xml")
-        IO.File.WriteAllText(sData, "<StandInData><User name='mgr7' password='p@ss 7' accountName='Ann Lee' userId='e77' displayName='mgr7@example.test'/>" &
-                             "<MfaCard><Cell row='7' code='70707070'/><Cell row='42' code='42424242'/></MfaCard><Store number='2403' name='Main St'/></StandInData>")
+        Dim sFile As String = IO.Path.Combine(sDir, "data.xml")
+        IO.File.WriteAllText(sFile, "<StandInData><User name='mgr7' password='p@ss 7' accountName='Ann Lee' userId='e77' displayName='mgr7@example.test'/>" &
+                             "<MfaCard><Cell row='7' code='70707070'/><Cell row='42' code='42424242'/></MfaCard>" & sData & "</StandInData>")
         Dim iPort As Integer = 18400 + New Random().Next(500)
-        moServer = StandInServer.Server.Start(sData, iPort)
+        Dim oServer As StandInServer.Server = StandInServer.Server.Start(sFile, iPort)
         Environment.SetEnvironmentVariable("GARNEREN_WEB_SERVER", "http://127.0.0.1:" & iPort)
         gsClearViewSUserName = "mgr7" : gsClearViewSPassword = "p@ss 7" : gsClearViewURL = "https://www.qssweb.com/clearview/mcdsso/mcdsso.aspx"
         giSecondsToWaitForWebPage = 5
-    End Sub
+        Return oServer
+    End Function
 
     Private Sub StopServer() Implements IDisposable.Dispose
         moServer.Stop()
@@ -30,7 +36,8 @@ Public Class ClearViewSessionTests
 
     ''' <summary>"Go to ClearView Automatically" on a new session form, its keep-alive timer held
     ''' until the sign-in is over, then one tick of it.</summary>
-    Private Shared Function GoInAuto() As frmClearviewSession
+    Friend Shared Function GoInAuto() As frmClearviewSession
+        If Not moWindowManager.IsValueCreated Then moWindowManager.Value.WaitForExit(1500)
         Dim f As New frmClearviewSession
         f.Show()
         f.TimerRefresh.Enabled = False
