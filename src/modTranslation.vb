@@ -47,8 +47,7 @@ Module modTranslation
                         Next
                     End With
                 Else
-                    If oControl.GetType = GetType(TabControl) Or
-                        oControl.GetType = GetType(GroupBox) Then
+                    If oControl.GetType = GetType(TabControl) Then
                         Dim MyTabControl As TabControl = CType(oControl, TabControl)
 
                         ' Each tab page is keyed by its own name.
@@ -357,9 +356,8 @@ Module modTranslation
             If dr.HasRows Then
                 While dr.Read
                     ' gsLangage is used as a column name and must match a column of tblTranslation
-                    ' exactly. A Null in that column gives an empty caption, since DBNull converts
-                    ' to "".
-                    oControl.Text = dr(gsLangage).ToString
+                    ' exactly. A Null or blank cell keeps the caption's current text.
+                    If dr(gsLangage).ToString <> "" Then oControl.Text = dr(gsLangage).ToString
                 End While
                 ' the record is in table
                 MyControlExistsInTranslationTable = True
