@@ -2,22 +2,16 @@
 ' stand-in against an in-process stand-in server with its own data; the settings (J20); the MFA
 ' card (J22).
 Public Class ClearViewSessionTests
+    Inherits NewDatabase
     Implements IDisposable
-    Private ReadOnly msDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "garneren-cv-" & Guid.NewGuid.ToString("N"))
     Private ReadOnly moServer As StandInServer.Server
 
     ' Mono's SendKeys sends only to the active window, which an X display has only under a window
     ' manager: one is started once for the test run (it ends with the display).
-    Private Shared ReadOnly moWindowManager As Lazy(Of Process) = New Lazy(Of Process)(Function() Process.Start("openbox"))
+    Private Shared ReadOnly moWindowManager As New Lazy(Of Process)(Function() Process.Start("openbox"))
 
     Public Sub New()
         If Not moWindowManager.IsValueCreated Then moWindowManager.Value.WaitForExit(1500)
-        IO.Directory.CreateDirectory(msDir)
-        db?.Close()
-        dbTransaltion?.Close()
-        gsDatabasePath = IO.Path.Combine(msDir, "data.db")
-        gsTransaltionDatabasePath = IO.Path.Combine(msDir, "translation.db")
-        Assert.True(VerifyDatabase())
         ' A new server knows no session: every cookie the process kept from an earlier test is dead.
         Dim sData As String = IO.Path.Combine(msDir, "data.xml")
         IO.File.WriteAllText(sData, "<StandInData><User name='mgr7' password='p@ss 7' accountName='Ann Lee' userId='e77' displayName='mgr7@example.test'/>" &
@@ -29,11 +23,9 @@ Public Class ClearViewSessionTests
         giSecondsToWaitForWebPage = 5
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Private Sub StopServer() Implements IDisposable.Dispose
         moServer.Stop()
-        db?.Close()
-        dbTransaltion?.Close()
-        IO.Directory.Delete(msDir, True)
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>"Go to ClearView Automatically" on a new session form, its keep-alive timer held
@@ -69,6 +61,66 @@ Public Class ClearViewSessionTests
             Assert.True(f.GroupBoxEnterMFA.Visible)
             Assert.Equal("N/A", f.lblSessionID.Text)
             Assert.Equal("ClearView: Not Connected", GarneRen.My.MyProject.Forms.frmMain.lblClearviewSession.Text)
+        End Using
+    End Sub
+
+    ''' <summary>Opens the settings dialog, lets fill act on it once shown, and saves.</summary>
+    Private Shared Sub SaveSettingsThrough(fill As Action(Of frmClearViewSettings))
+        Using f As New frmClearViewSettings
+            AddHandler f.Shown, Sub()
+                                    fill(f)
+                                    f.cmdSave.PerformClick()
+                                End Sub
+            f.LoadTheForm(Nothing)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreSavedEncryptedAndLoadedBack()
+        gbClearViewMultiUser = False
+        SaveSettingsThrough(Sub(f)
+                                f.cmdURL.PerformClick()
+                                f.txtUserName.Text = "mgr8" : f.txtPassword.Text = "pw é;8" : f.txtSupName.Text = "Martin-Syvanix"
+                            End Sub)
+        Assert.NotEqual("pw é;8", ReadIni("ClearView", "gsClearViewSPassword", ""))
+        gsClearViewURL = "" : gsClearViewSUserName = "" : gsClearViewSPassword = "" : gsClearViewSupName = ""
+        Assert.True(LoadProgramSettings())
+        Assert.Equal("https://www.qssweb.com/clearview/mcdsso/mcdsso.aspx|mgr8|pw é;8|Martin-Syvanix", String.Join("|", gsClearViewURL, gsClearViewSUserName, gsClearViewSPassword, gsClearViewSupName))
+
+        ' Multi-user: the defaults are the INI's; each user's own settings are kept apart.
+        SaveSettingsThrough(Sub(f)
+                                f.chkMultiUser.Checked = True
+                                f.txtUserName.Text = "mgr9" : f.txtPassword.Text = "pw9"
+                                f.cmdSetAsDefault.PerformClick()
+                                f.txtUserName.Text = "" : f.txtPassword.Text = ""
+                                f.cmdLoadFromDefaults.PerformClick()
+                            End Sub)
+        gsClearViewSUserName = "" : gsClearViewSPassword = ""
+        Assert.True(LoadProgramSettings())
+        Assert.True(gbClearViewMultiUser)
+        Assert.Equal("mgr9|pw9|Martin-Syvanix", String.Join("|", gsClearViewSUserName, gsClearViewSPassword, gsClearViewSupName))
+        gbClearViewMultiUser = False
+        Assert.True(SaveProgramSettings())
+    End Sub
+
+    <Fact>
+    Public Sub TheMfaCardIsToppedUpWithTheRowsThatAreMissing()
+        Using f As New frmMFAImport
+            Assert.Equal(100, f.ImportMyCard(String.Join(vbCrLf, Enumerable.Range(1, 100).Select(Function(i) i & " " & (10000000 + i)))))
+        End Using
+        Using f As New frmMFA
+            f.Show()
+            Assert.Equal(100, f.ListView1.Items.Count)
+            f.ListView1.Items(36).Selected = True
+            f.DeleteToolStripMenuItem.PerformClick()
+            Assert.Equal(99, f.ListView1.Items.Count)
+        End Using
+        Using f As New frmMFA
+            f.Show()
+            Assert.Equal(100, f.ListView1.Items.Count)
+            Assert.Equal("00000000", GetMyMFA(37))
+            Assert.Equal("10000100", GetMyMFA(100))
+            Assert.Equal("10000036", GetMyMFA(36))
         End Using
     End Sub
 End Class
