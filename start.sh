@@ -3,7 +3,8 @@
 # (stubs/StandInServer), starts the server in the background on 127.0.0.1, port $GARNEREN_PORT
 # (8090 unless set), with the data file stubs/StandInData.xml, points the program's WebBrowser at it
 # (GARNEREN_WEB_SERVER), puts stubs/ (the notepad stand-in) on PATH and runs the program on $DISPLAY,
-# or under xvfb-run when there is none.
+# or under xvfb-run when there is none. The licence server's MariaDB is started and the program's INI
+# pointed at the server's REST service first (stubs/stand-ins).
 # A window manager is started too (it exits at once where one runs already): Mono's SendKeys, which
 # the ClearView sign-in uses, reaches only the active window, and X has one only under a manager.
 set -euo pipefail
@@ -12,6 +13,7 @@ dotnet build src >/dev/null
 dotnet build stubs/StandInServer >/dev/null
 export PATH="$PWD/stubs:$PATH"
 port="${GARNEREN_PORT:-8090}"
+stubs/stand-ins src/bin/Debug/net48 "$port"
 mono stubs/StandInServer/bin/Debug/net48/StandInServer.exe stubs/StandInData.xml "$port" &
 server=$!
 trap 'kill $server' EXIT
