@@ -156,28 +156,23 @@ Partial Public Class frmChartOfAccounts
         MapLine(bToForm, chkSyvanixGST, txtSyvanixGSTDebit, txtSyvanixGSTCredit, txtSyvanixGSTDescription, c.SyvanixGST_Check, c.SyvanixGST_Debit, c.SyvanixGST_Credit, c.SyvanixGST_Name)
         MapLine(bToForm, chkSyvanixPST, txtSyvanixPSTDebit, txtSyvanixPSTCredit, txtSyvanixPSTDescription, c.SyvanixPST_Check, c.SyvanixPST_Debit, c.SyvanixPST_Credit, c.SyvanixPST_Name)
         MapLine(bToForm, chkSyvanixHST, txtSyvanixHSTDebit, txtSyvanixHSTCredit, txtSyvanixHSTDescription, c.SyvanixHST_Check, c.SyvanixHST_Debit, c.SyvanixHST_Credit, c.SyvanixHST_Name)
-        MapLine(bToForm, chkSales, Nothing, Nothing, txtDeposit1Name2, c.chkSales, Nothing, Nothing, c.Deposit1_Name2)
-        MapLine(bToForm, chkGiftCardsOnly, Nothing, Nothing, Nothing, c.chkGiftCardsOnly, Nothing, Nothing, Nothing)
-        MapLine(bToForm, chkMultipleDailyCashDeposits, Nothing, Nothing, Nothing, c.MultipleDailyCashDeposits, Nothing, Nothing, Nothing)
         If bToForm Then
-            txtPrefix.Text = c.Prefix
+            chkSales.Checked = c.chkSales : chkGiftCardsOnly.Checked = c.chkGiftCardsOnly
+            chkMultipleDailyCashDeposits.Checked = c.MultipleDailyCashDeposits
+            txtDeposit1Name2.Text = c.Deposit1_Name2 : txtPrefix.Text = c.Prefix
         Else
-            c.Prefix = txtPrefix.Text
+            c.chkSales = chkSales.Checked : c.chkGiftCardsOnly = chkGiftCardsOnly.Checked
+            c.MultipleDailyCashDeposits = chkMultipleDailyCashDeposits.Checked
+            c.Deposit1_Name2 = txtDeposit1Name2.Text : c.Prefix = txtPrefix.Text
         End If
     End Sub
 
     Private Sub MapLine(ByVal bToForm As Boolean, chk As CheckBox, txtDebit As TextBox, txtCredit As TextBox, txtName As TextBox,
                         ByRef bCheck As Boolean, ByRef sDebit As String, ByRef sCredit As String, ByRef sName As String)
         If bToForm Then
-            chk.Checked = bCheck
-            If txtDebit IsNot Nothing Then txtDebit.Text = sDebit
-            If txtCredit IsNot Nothing Then txtCredit.Text = sCredit
-            If txtName IsNot Nothing Then txtName.Text = sName
+            chk.Checked = bCheck : txtDebit.Text = sDebit : txtCredit.Text = sCredit : txtName.Text = sName
         Else
-            bCheck = chk.Checked
-            If txtDebit IsNot Nothing Then sDebit = txtDebit.Text
-            If txtCredit IsNot Nothing Then sCredit = txtCredit.Text
-            If txtName IsNot Nothing Then sName = txtName.Text
+            bCheck = chk.Checked : sDebit = txtDebit.Text : sCredit = txtCredit.Text : sName = txtName.Text
         End If
     End Sub
 

@@ -36,26 +36,39 @@ Public Module modGeneral
     End Function
 
     ''' <summary>
+    ''' The index of the key's line in its section (-1 when absent); iSectionLine gets the section's
+    ''' header line (-1 when absent).
+    ''' </summary>
+    Private Function KeyLineIndex(ByVal aLines As List(Of String), ByVal sSection As String, ByVal sKey As String, ByRef iSectionLine As Integer) As Integer
+        iSectionLine = -1
+        Dim sCurrentSection As String = Nothing
+        For i As Integer = 0 To aLines.Count - 1
+            Dim s As String = aLines(i).Trim
+            If s.StartsWith("[") And s.EndsWith("]") Then
+                sCurrentSection = s.Substring(1, s.Length - 2)
+                If iSectionLine < 0 AndAlso String.Equals(sCurrentSection, sSection, StringComparison.OrdinalIgnoreCase) Then iSectionLine = i
+            ElseIf String.Equals(sCurrentSection, sSection, StringComparison.OrdinalIgnoreCase) AndAlso s.Contains("=") AndAlso
+                String.Equals(s.Substring(0, s.IndexOf("=")).Trim, sKey, StringComparison.OrdinalIgnoreCase) Then
+                Return i
+            End If
+        Next
+        Return -1
+    End Function
+
+    Private Function IniLines(ByVal sFile As String) As List(Of String)
+        Return New List(Of String)(If(File.Exists(sFile), File.ReadAllLines(sFile), New String() {}))
+    End Function
+
+    ''' <summary>
     ''' A missing file, section or key gives the default unchanged; a stored value comes back as
     ''' text, which the caller's variable converts to its own type.
     ''' </summary>
     Private Function ReadFromIniFile(ByVal sFile As String, ByVal sSection As String, ByVal sKey As String, ByVal oDefault As Object) As Object
         Dim zzRet As Object = oDefault
         Try
-            If File.Exists(sFile) Then
-                Dim sCurrentSection As String = ""
-                For Each sLine As String In File.ReadAllLines(sFile)
-                    Dim s As String = sLine.Trim
-                    If s.StartsWith("[") And s.EndsWith("]") Then
-                        sCurrentSection = s.Substring(1, s.Length - 2)
-                    ElseIf String.Equals(sCurrentSection, sSection, StringComparison.OrdinalIgnoreCase) And s.Contains("=") Then
-                        If String.Equals(s.Substring(0, s.IndexOf("=")).Trim, sKey, StringComparison.OrdinalIgnoreCase) Then
-                            zzRet = s.Substring(s.IndexOf("=") + 1).Trim
-                            Exit For
-                        End If
-                    End If
-                Next
-            End If
+            Dim aLines As List(Of String) = IniLines(sFile)
+            Dim iLine As Integer = KeyLineIndex(aLines, sSection, sKey, 0)
+            If iLine >= 0 Then zzRet = aLines(iLine).Substring(aLines(iLine).IndexOf("=") + 1).Trim
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "ReadFromIniFile", ex.Message, Erl)
         End Try
@@ -69,42 +82,17 @@ Public Module modGeneral
     Private Function WriteToIniFile(ByVal sFile As String, ByVal sSection As String, ByVal sKey As String, ByVal oValue As Object) As Boolean
         Dim zzRet As Boolean = False
         Try
-            Dim sValue As String = ""
-            If TypeOf oValue Is [Enum] Then
-                sValue = Convert.ToInt64(oValue).ToString
-            ElseIf oValue IsNot Nothing Then
-                sValue = CStr(oValue)
-            End If
-
-            Dim aLines As New List(Of String)
-            If File.Exists(sFile) Then aLines.AddRange(File.ReadAllLines(sFile))
-
-            Dim iSectionLine As Integer = -1
-            Dim iInsertAt As Integer = -1
-            Dim bDone As Boolean = False
-            For i As Integer = 0 To aLines.Count - 1
-                Dim s As String = aLines(i).Trim
-                If s.StartsWith("[") And s.EndsWith("]") Then
-                    If iSectionLine >= 0 Then Exit For
-                    If String.Equals(s.Substring(1, s.Length - 2), sSection, StringComparison.OrdinalIgnoreCase) Then
-                        iSectionLine = i
-                        iInsertAt = i + 1
-                    End If
-                ElseIf iSectionLine >= 0 Then
-                    If s.Contains("=") AndAlso String.Equals(s.Substring(0, s.IndexOf("=")).Trim, sKey, StringComparison.OrdinalIgnoreCase) Then
-                        aLines(i) = sKey & "=" & sValue
-                        bDone = True
-                        Exit For
-                    End If
-                    If s <> "" Then iInsertAt = i + 1
-                End If
-            Next
-            If Not bDone Then
-                If iSectionLine < 0 Then
-                    aLines.Add("[" & sSection & "]")
-                    iInsertAt = aLines.Count
-                End If
-                aLines.Insert(iInsertAt, sKey & "=" & sValue)
+            Dim sLine As String = sKey & "=" & If(TypeOf oValue Is [Enum], Convert.ToInt64(oValue).ToString, CStr(oValue))
+            Dim aLines As List(Of String) = IniLines(sFile)
+            Dim iSectionLine As Integer
+            Dim iLine As Integer = KeyLineIndex(aLines, sSection, sKey, iSectionLine)
+            If iLine >= 0 Then
+                aLines(iLine) = sLine
+            ElseIf iSectionLine >= 0 Then
+                aLines.Insert(iSectionLine + 1, sLine)
+            Else
+                aLines.Add("[" & sSection & "]")
+                aLines.Add(sLine)
             End If
             File.WriteAllLines(sFile, aLines.ToArray)
             zzRet = True
@@ -209,13 +197,7 @@ Public Module modGeneral
     Public Function GetIPv4Addresses() As String
         Dim zzRet As String = ""
         Try
-            Dim aAddresses As New List(Of String)
-            For Each oAddress As Net.IPAddress In Net.Dns.GetHostAddresses(Net.Dns.GetHostName())
-                If oAddress.AddressFamily = Net.Sockets.AddressFamily.InterNetwork AndAlso Not Net.IPAddress.IsLoopback(oAddress) Then
-                    aAddresses.Add(oAddress.ToString)
-                End If
-            Next
-            zzRet = String.Join(", ", aAddresses)
+            zzRet = String.Join(", ", Net.Dns.GetHostAddresses(Net.Dns.GetHostName()).Where(Function(a) a.AddressFamily = Net.Sockets.AddressFamily.InterNetwork AndAlso Not Net.IPAddress.IsLoopback(a)))
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "GetIPv4Addresses", ex.Message, Erl)
         End Try

@@ -53,17 +53,6 @@ Public Class AccountingSummaryTests
         Return f.ListView1.Items.Cast(Of ListViewItem).FirstOrDefault(Function(o) o.SubItems(5).Text = sDate)
     End Function
 
-    ' Answers the next modal dialog (MsgBox, ShowDialog) from a timer of the UI loop.
-    Private Sub AnswerNextDialog(eAnswer As DialogResult)
-        Dim t As New Timer With {.Interval = 150}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.Modal Then t.Stop() : f.DialogResult = eAnswer : Exit For
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     ' Deposits in one entry (two cash deposits, cards credited, mobile cards on their own
     ' accounts), sales in another (PST debited on its account, so a difference line levels it).
     Private Function DepositsAndSalesChart() As ChartOfAccount_struc
@@ -165,8 +154,9 @@ Public Class AccountingSummaryTests
             Assert.Equal("False", Row(f, "2024-03-07").SubItems(3).Text)
 
             Row(f, "2024-03-06").Selected = True
-            AnswerNextDialog(DialogResult.Yes)
-            f.DeleteSelectedToolStripMenuItem.PerformClick()
+            Using t As Timer = Answering(DialogResult.Yes)
+                f.DeleteSelectedToolStripMenuItem.PerformClick()
+            End Using
             Assert.Null(Row(f, "2024-03-06"))
             Assert.Equal(1, f.ListView1.Items.Count)
             Assert.Equal(0.0, GetSumOfField("tblAccountingSummaryCashDeposits", "Total", "tblAccountingSummary_ID", ID))
@@ -179,8 +169,9 @@ Public Class AccountingSummaryTests
         NewDay(lCompany, "2024-03-06", {"Sales_Total", 800, "Sales_Net", 700}, 500, 280)
         Using f As frmAccountingSummary = OpenList("70004")
             Row(f, "2024-03-06").Selected = True
-            AnswerNextDialog(DialogResult.OK)
-            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ListView1, {EventArgs.Empty})
+            Using t As Timer = Answering(DialogResult.OK)
+                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ListView1, {EventArgs.Empty})
+            End Using
             With GarneRen.My.MyProject.Forms.frmAccountingSummaryDeposits
                 Assert.Equal(2, .lstDeposits.Items.Count)
                 Assert.Equal("780.00", .lblTotal.Text)

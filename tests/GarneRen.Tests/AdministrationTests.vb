@@ -30,21 +30,6 @@ Public Class AdministrationTests
         MyBase.Dispose()
     End Sub
 
-    ' Acts on the topmost modal dialog (MsgBox, ShowDialog) from a timer of the UI loop, until disposed.
-    Private Function OnDialog(fAct As Action(Of Form)) As Timer
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Modal)
-                               If f IsNot Nothing Then fAct(f)
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
-    Private Function Answering(eAnswer As DialogResult) As Timer
-        Return OnDialog(Sub(f) f.DialogResult = eAnswer)
-    End Function
-
     ' J27: the site name typed, an ID generated when there is none yet, then Register; the unique ID.
     Private Function Register(sSiteName As String) As String
         Using f As New frmAdministration, t As Timer = Answering(DialogResult.OK)

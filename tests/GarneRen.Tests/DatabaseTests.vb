@@ -1,5 +1,3 @@
-Imports System.IO.Compression
-
 ' Issue 3: the program's data functions on the Jet/ACE stand-in (stubs/OleDb.vb). Each test gets
 ' a new data.db and translation.db built by VerifyDatabase.
 Public Class DatabaseTests
@@ -123,21 +121,7 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub CashSheetLoadsTheFirstSheetOfAWorkbook()
-        Dim sFile As String = IO.Path.Combine(msDir, "cash.xlsx")
-        Const M As String = "http://schemas.openxmlformats.org/", R As String = M & "officeDocument/2006/relationships"
-        Dim oParts As New Dictionary(Of String, String) From {
-            {"[Content_Types].xml", "<Types xmlns=""" & M & "package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/></Types>"},
-            {"_rels/.rels", "<Relationships xmlns=""" & M & "package/2006/relationships""><Relationship Id=""r1"" Type=""" & R & "/officeDocument"" Target=""xl/workbook.xml""/></Relationships>"},
-            {"xl/workbook.xml", "<workbook xmlns=""" & M & "spreadsheetml/2006/main"" xmlns:r=""" & R & """><sheets><sheet name=""Cash"" sheetId=""1"" r:id=""r1""/></sheets></workbook>"},
-            {"xl/_rels/workbook.xml.rels", "<Relationships xmlns=""" & M & "package/2006/relationships""><Relationship Id=""r1"" Type=""" & R & "/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"},
-            {"xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & M & "spreadsheetml/2006/main""><sheetData><row r=""1""><c r=""A1"" t=""inlineStr""><is><t>Store</t></is></c><c r=""B1"" t=""inlineStr""><is><t>Amount</t></is></c></row><row r=""2""><c r=""A2"" t=""inlineStr""><is><t>North</t></is></c><c r=""B2""><v>12.5</v></c></row></sheetData></worksheet>"}}
-        Using z As New ZipArchive(IO.File.Create(sFile), ZipArchiveMode.Create)
-            For Each p In oParts
-                Using w As New IO.StreamWriter(z.CreateEntry(p.Key).Open())
-                    w.Write(p.Value)
-                End Using
-            Next
-        End Using
+        Dim sFile As String = WriteWorkbook(IO.Path.Combine(msDir, "cash.xlsx"), "Cash", {New String() {"Store", "Amount"}, New String() {"North", "12.5"}})
         Using f As New frmCashSheet
             f.txtFile.Text = sFile
             GetType(frmCashSheet).GetMethod("LoadFileToDataGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.IO.Compression
 Imports System.Reflection
 Imports System.Drawing
 
@@ -23,22 +22,7 @@ Public Class TransfersTests
     End Sub
 
     Private Function MakeXlsx() As String
-        Dim sFile As String = Path.Combine(msDir, "transfers.xlsx")
-        Const R As String = "http://schemas.openxmlformats.org/"
-        Using z As New ZipArchive(File.Create(sFile), ZipArchiveMode.Create)
-            Dim Put = Sub(sName As String, sXml As String)
-                          Using w As New StreamWriter(z.CreateEntry(sName).Open)
-                              w.Write(sXml)
-                          End Using
-                      End Sub
-            Put("[Content_Types].xml", "<Types xmlns=""" & R & "package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>")
-            Put("_rels/.rels", "<Relationships xmlns=""" & R & "package/2006/relationships""><Relationship Id=""r1"" Type=""" & R & "officeDocument/2006/relationships/officeDocument"" Target=""xl/workbook.xml""/></Relationships>")
-            Put("xl/workbook.xml", "<workbook xmlns=""" & R & "spreadsheetml/2006/main"" xmlns:r=""" & R & "officeDocument/2006/relationships""><sheets><sheet name=""Sheet1"" sheetId=""1"" r:id=""r1""/></sheets></workbook>")
-            Put("xl/_rels/workbook.xml.rels", "<Relationships xmlns=""" & R & "package/2006/relationships""><Relationship Id=""r1"" Type=""" & R & "officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>")
-            Put("xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & R & "spreadsheetml/2006/main""><sheetData>" & String.Concat(maRows.Select(Function(aRow, i) "<row r=""" & (i + 1) & """>" &
-                String.Concat(aRow.Select(Function(s, k) If(i > 0 And k = 7, "<c><v>" & s & "</v></c>", "<c t=""inlineStr""><is><t>" & s & "</t></is></c>"))) & "</row>")) & "</sheetData></worksheet>")
-        End Using
-        Return sFile
+        Return WriteWorkbook(Path.Combine(msDir, "transfers.xlsx"), "Sheet1", maRows)
     End Function
 
     Private Function MakeWebPage() As String
