@@ -49,6 +49,14 @@ Public Class frmLabourAdjustments
             Dim dDate As Date = CDate(cmdDate.Text)
             If frmLabourAdjustmentsChoice.LoadTheForm(iChoice, Me) AndAlso frmPickDate.LoadTheForm(dDate, dDate, True, False, Me) Then
                 cmdDate.Text = Format(dDate, "yyyy-MM-dd")
+                ' Changing the existing date moves every line to the picked day, keeping its times.
+                If iChoice = LabourAdjustmentDateChangeChoice_e.ChangeExistingDate Then
+                    For Each li As ListViewItem In ListView1.Items
+                        For c As Integer = LabourColumns.TimeFrom To LabourColumns.TimeTo
+                            li.SubItems(c).Text = Format(dDate.Date + CDate(li.SubItems(c).Text).TimeOfDay, "yyyy-MM-dd HH:mm:ss")
+                        Next
+                    Next
+                End If
             End If
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdDate_Click", ex.Message, Erl)

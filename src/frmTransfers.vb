@@ -381,6 +381,7 @@ ExitMe:
                             Next
                             dr = Nothing
                             For Each row As DataGridViewRow In dgv.Rows
+                                If row.IsNewRow Then Continue For
                                 dr = dt.NewRow()
                                 For Each cell As DataGridViewCell In row.Cells
                                     dr(cell.ColumnIndex) = cell.Value

@@ -185,6 +185,14 @@ Namespace Global.System.Data.OleDb
             Return d
         End Function
 
+        ' Whether a SUM(...) match is over a CURRENCY column of its table, or of the FROM that follows it.
+        Private Function SumsCurrency(ByVal c As SqliteConnection, ByVal sql As String, ByVal x As Match) As Boolean
+            Dim table As String = x.Groups(1).Value
+            If table = "" Then table = Regex.Match(sql.Substring(x.Index), "\bFROM\s+(\[[^\]]*\]|\w+)", Opt).Groups(1).Value
+            Dim types As Dictionary(Of String, String) = Columns(c, Bare(table))
+            Return types.ContainsKey(Bare(x.Groups(2).Value)) AndAlso Kind(types(Bare(x.Groups(2).Value))) = "CURRENCY"
+        End Function
+
         Private Function Bare(ByVal name As String) As String
             Return name.Trim.TrimStart("["c).TrimEnd("]"c)
         End Function
@@ -231,6 +239,9 @@ Namespace Global.System.Data.OleDb
             sql = Regex.Replace(sql, "^(\s*CREATE\s+(?:UNIQUE\s+)?INDEX\s+)(\S+)(\s+ON\s+)(\S+)", Function(x) x.Groups(1).Value & "[" & Bare(x.Groups(4).Value) & "." & Bare(x.Groups(2).Value) & "]" & x.Groups(3).Value & x.Groups(4).Value, Opt)
 
             sql = Translate(sql, n)
+            ' Jet sums CURRENCY as exact fixed-point; SQLite sums the stored doubles, so such a sum
+            ' is rounded to Currency's four places.
+            sql = Regex.Replace(sql, "\bSUM\s*\(\s*(?:(\[[^\]]*\]|\w+)\.)?(\[[^\]]*\]|\w+)\s*\)", Function(x) If(SumsCurrency(c, sql, x), "ROUND(" & x.Value & ", 4)", x.Value), Opt)
             ' SQLite's SET takes no table name before a column: [t].[c] = ... becomes [c] = ...
             If Regex.IsMatch(sql, "^\s*UPDATE\s", Opt) Then sql = Regex.Replace(sql, "(\bSET\s+|,\s*)(?:\[[^\]]*\]|\w+)\.(\[[^\]]*\]|\w+)(?=\s*=)", "$1$2", Opt)
             If n > pars.Count Then Throw Fail("No value given for one or more required parameters.")

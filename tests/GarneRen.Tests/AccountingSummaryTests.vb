@@ -115,6 +115,19 @@ Public Class AccountingSummaryTests
         End Using
     End Sub
 
+    ' Jet sums Currency exactly: 481.96 + 307.97 matches 789.93 with no tolerance.
+    <Fact>
+    Public Sub DepositsAddingUpToTheTotalPassAtZeroTolerance()
+        gdTolerence = 0
+        Dim lCompany As Long = NewCompany("70005", 75, DepositsAndSalesChart())
+        NewDay(lCompany, "2024-03-05", {"Sales_Total", 789.93, "Sales_Product", 789.93}, 481.96, 307.97)
+        Using f As frmAccountingSummary = OpenList("70005"), t As Timer = Answering(DialogResult.OK)
+            Row(f, "2024-03-05").Selected = True
+            f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            Assert.Contains("E240305Depot Clearview - 70005", IO.File.ReadAllText(IO.Directory.GetFiles(msDir, "GlImport.*").Single))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub GiftCardsOnlyExportsTheNetGiftCardEntry()
         Dim lCompany As Long = NewCompany("70002", 72, New ChartOfAccount_struc With {.chkSales = True, .chkGiftCardsOnly = True, .Prefix = "QC",

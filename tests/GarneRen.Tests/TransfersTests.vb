@@ -11,9 +11,9 @@ Public Class TransfersTests
         New String() {"2024-01-05", "T3", "Lids", "2", "2403 - Main St", "Elm Rd", "case", "25.5"},
         New String() {"2024-01-06", "T4", "Buns", "1", "2403 - Main St", "Oak Ave", "case", "10"}}
 
-    ' Three companies whose Company_Name and Clearview_Name differ, each with its export folder.
+    ' Four companies (the last with no transfers) whose Company_Name and Clearview_Name differ, each with its export folder.
     Private Sub AddCompanies()
-        For Each c In {"1|2403|Main St|1101", "2|2404|Oak Ave|1102", "3|2405|Elm Rd|1103"}
+        For Each c In {"1|2403|Main St|1101", "2|2404|Oak Ave|1102", "3|2405|Elm Rd|1103", "4|2406|Bay St|1104"}
             Dim a As String() = c.Split("|"c)
             Dim oRec As New Company_Struc With {.Unique_Number = a(0), .Reference_Number = a(1), .Company_Name = a(2),
                 .Clearview_Name = a(1) & " - " & a(2), .Credit_Account = a(3), .Path_Export = Directory.CreateDirectory(Path.Combine(msDir, a(1))).FullName}
@@ -66,8 +66,11 @@ Public Class TransfersTests
     Public Sub ExportWritesEachRestaurantsJournal()
         Using f As New frmTransfers
             LoadTransfers(f, MakeXlsx(), False)
+            ' A restaurant with no lines keeps its earlier journal.
+            File.WriteAllText(Path.Combine(msDir, "2406", "Journal.001"), "earlier")
             f.cmdExport.PerformClick()
         End Using
+        Assert.Equal("earlier", File.ReadAllText(Path.Combine(msDir, "2406", "Journal.001")))
         Assert.Equal({"Transfers", "LGL7", "E" & Format(Now, "yyMMdd") & "Transfers",
                       "X   1101" & "From: 2403 - Main St".PadRight(30) & Space(9) & "25.50".PadLeft(9),
                       "X   5000" & Space(30) & "25.50".PadLeft(9) & Space(9)}, File.ReadAllLines(Path.Combine(msDir, "2405", "Journal.001")))
@@ -103,6 +106,27 @@ Public Class TransfersTests
             Assert.True(bRefused)
             Assert.Equal({"Main St", "Oak Ave", "Ann", "1.50", "30.00", "2024-01-05 09:00:00", "2024-01-05 10:30:00"},
                          f.ListView1.Items.Cast(Of ListViewItem).Single.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChangeDateForActiveListMovesEachLineKeepingItsTimes()
+        Using f As New frmLabourAdjustments, t As Timer = OnDialog(Sub(d)
+                                                                        If TypeOf d Is frmLabourAdjustmentsChoice Then
+                                                                            CType(d, frmLabourAdjustmentsChoice).rbChangeDate.Checked = True
+                                                                            CType(d, frmLabourAdjustmentsChoice).cmdConfirm.PerformClick()
+                                                                        ElseIf TypeOf d Is frmPickDate Then
+                                                                            CType(d, frmPickDate).MonthCalendar1.SetDate(#2024-02-20#)
+                                                                            CType(d, frmPickDate).cmdOk.PerformClick()
+                                                                        End If
+                                                                    End Sub)
+            f.Show()
+            f.ListView1.Items.Add(New ListViewItem({"Main St", "Oak Ave", "Ann", "1.50", "30.00", "2024-01-05 09:00:00", "2024-01-05 10:30:00"}))
+            f.ListView1.Items.Add(New ListViewItem({"Oak Ave", "Main St", "Bob", "2.00", "40.00", "2024-01-06 13:00:00", "2024-01-06 15:00:00"}))
+            f.cmdDate.PerformClick()
+            Assert.Equal("2024-02-20", f.cmdDate.Text)
+            Assert.Equal({"2024-02-20 09:00:00|2024-02-20 10:30:00", "2024-02-20 13:00:00|2024-02-20 15:00:00"},
+                         f.ListView1.Items.Cast(Of ListViewItem).Select(Function(li) li.SubItems(5).Text & "|" & li.SubItems(6).Text))
         End Using
     End Sub
 End Class
