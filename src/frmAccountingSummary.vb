@@ -424,7 +424,7 @@ Public Class frmAccountingSummary
     End Sub
     ''' <summary>
     ''' Exports the selected days into one text buffer, which is written to the company's export
-    ''' folder when the last selected item is reached.
+    ''' folder once every selected item is done.
     ''' </summary>
     Private Sub ExportMyLine(Optional WithPreview As Boolean = False, Optional AllInOneFile As Boolean = False)
         Try
@@ -435,6 +435,8 @@ Public Class frmAccountingSummary
             Dim myStructure As New AccountingSummary_struc
             Dim I As Integer = 0
             Dim sMultipleDays As String = ""
+            Dim sExportFile As String = ""
+            Dim aExportedIDs As New List(Of Long)
             If ListView1.SelectedItems.Count > 0 Then
 
                 ' The two header lines are written once, ahead of every day's text.
@@ -467,31 +469,27 @@ Public Class frmAccountingSummary
                             ' longer numbers.
                             Dim sExportFileName As String = "GlImport." & sExportFolder & Format(I, "00")
                             If DoTheWork(myReadStructure, WithPreview, MakeZeroIfNull(oListItem.Text, ""), AllInOneFile, sMultipleDays, ThisIsTheLastRecord) = True Then
-
-                                If ThisIsTheLastRecord = True Then
-                                    If TextToFile(sMultipleDays, myReadStructure.RelatingCompany.Path_Export & "\" & sExportFileName, True) Then
-
-                                        ' Notepad opens the written file. Shell does not wait for
-                                        ' it to close.
-                                        If WithPreview = True Then Shell("notepad " & myReadStructure.RelatingCompany.Path_Export & "\" & sExportFileName, 1)
-                                    End If
-                                End If
-
-                                ' A day is flagged as exported once its text is in the buffer. The
-                                ' file itself is written only at the last selected item.
-                                If UpdateExportedFlag(myReadStructure.ID, True, "tblAccountingSummary") = True Then
-
-                                End If
+                                ' The day's text is in the buffer. The file, named after the last
+                                ' day exported, is written once every selected item is done.
+                                sExportFile = myReadStructure.RelatingCompany.Path_Export & "\" & sExportFileName
+                                aExportedIDs.Add(myReadStructure.ID)
                             Else
-                                ' A failed day ends the run: nothing is written and the list is
-                                ' not reloaded, while days handled before it keep their exported
-                                ' flag.
+                                ' A failed day ends the run: nothing is written, no day is flagged
+                                ' and the list is not reloaded.
                                 Return
                             End If
 
                         End If
                     End If
                 Next
+                If aExportedIDs.Count > 0 AndAlso TextToFile(sMultipleDays, sExportFile, True) Then
+                    ' Notepad opens the written file. Shell does not wait for it to close.
+                    If WithPreview = True Then Shell("notepad " & sExportFile, 1)
+                    ' A day is flagged as exported once the file holds its text.
+                    For Each lExportedID As Long In aExportedIDs
+                        UpdateExportedFlag(lExportedID, True, "tblAccountingSummary")
+                    Next
+                End If
                 LoadTheList()
             End If
         Catch ex As Exception

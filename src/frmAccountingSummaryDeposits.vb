@@ -191,6 +191,7 @@ Public Class frmAccountingSummaryDeposits
             WriteToErrorLog(msModuleName, "LoadTheDepositList", ex.Message, 0)
         Finally
             Cursor = Cursors.Default
+            If rsData IsNot Nothing Then rsData.Close()
             rsData = Nothing
             cmdGetData.Dispose()
             cmdGetData = Nothing

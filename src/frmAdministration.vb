@@ -345,9 +345,9 @@ Public Class frmAdministration
 
     ''' <summary>
     ''' Jet needs the file free, so the open connection is closed and dropped first. The file is
-    ''' moved to TempData.db and compacted back to gsDatabasePath in Engine Type 5 format. If
-    ''' compaction throws, the data stays in TempData.db, gsDatabasePath has no file and db is left
-    ''' Nothing.
+    ''' moved to TempData.db and compacted back to gsDatabasePath in Engine Type 5 format. If a
+    ''' step throws, the connection is opened again on gsDatabasePath; when the compaction itself
+    ''' threw, the data stays in TempData.db and gsDatabasePath has no file to open.
     ''' </summary>
     Private Sub cmdCompactAndRepair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCompactAndRepair.Click
         Try
@@ -379,6 +379,7 @@ Public Class frmAdministration
             End If
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdCompactAndRepair_Click", ex.Message, Erl)
+            ConnectToDatabase(db, "")
         End Try
     End Sub
 

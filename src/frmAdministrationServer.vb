@@ -93,8 +93,11 @@ Public Class frmAdministrationServer
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
         If (lstSites.SelectedItems.Count > 0) Then
             If (ConfirmDelete("")) Then
-                ' Only the first selected site is deleted, even when several are selected.
-                DeleteMyRowViewWebService("`garneren`.`tblsites`", MakeZeroIfNull(lstSites.SelectedItems(0).Text, ""))
+                ' Only the first selected site is deleted, even when several are selected. The list
+                ' is reloaded once the server has deleted it.
+                If DeleteMyRowViewWebService("`garneren`.`tblsites`", MakeZeroIfNull(lstSites.SelectedItems(0).Text, "")) Then
+                    LoadTheList()
+                End If
             End If
         End If
     End Sub

@@ -2438,7 +2438,6 @@ Partial Class frmChartOfAccounts
 		'
 		'frmChartOfAccounts
 		'
-		Me.AcceptButton = Me.cmdCancel
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.CancelButton = Me.cmdCancel

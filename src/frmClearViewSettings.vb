@@ -77,8 +77,8 @@ Public Class frmClearViewSettings
     End Sub
     Private Sub EnableDisableButtons()
         ' Shared defaults can be used only in multi-user mode.
-        cmdLoadFromDefaults.Enabled = gbClearViewMultiUser
-        cmdSetAsDefault.Enabled = gbClearViewMultiUser
+        cmdLoadFromDefaults.Enabled = chkMultiUser.Checked
+        cmdSetAsDefault.Enabled = chkMultiUser.Checked
     End Sub
     Private Sub cmdSetAsDefault_Click(sender As Object, e As EventArgs) Handles cmdSetAsDefault.Click
         Try
@@ -102,8 +102,7 @@ Public Class frmClearViewSettings
     End Sub
 
     Private Sub chkMultiUser_CheckedChanged(sender As Object, e As EventArgs) Handles chkMultiUser.CheckedChanged
-        ' Updates the global at once, so this applies even if the dialog is later cancelled.
-        gbClearViewMultiUser = chkMultiUser.Checked
+        ' The global changes only on Save (LoadTheForm).
         EnableDisableButtons()
     End Sub
 End Class

@@ -7,9 +7,9 @@ Public Class frmMFA
         TranslateMyControl(ToolStrip1, Me)
         TranslateMyControl(ListView1, Me)
         If LoadTheList(ListView1) Then
+            ' Top up only when the table, read in full, holds fewer than 100 rows.
+            If ListView1.Items.Count < 100 Then MakeSureWeHave100Rows()
         End If
-        ' Top up only when the table holds fewer than 100 rows.
-        If ListView1.Items.Count < 100 Then MakeSureWeHave100Rows()
     End Sub
     ''' <summary>
     ''' Returns True once the list is filled. On error it logs and returns False, and the list may
@@ -49,6 +49,7 @@ Public Class frmMFA
             WriteToErrorLog(msModuleName, "LoadTheList", ex.Message, 0)
         Finally
             Cursor = Cursors.Default
+            If dtr IsNot Nothing Then dtr.Close()
             dtr = Nothing
             cmd.Dispose()
             cmd = Nothing

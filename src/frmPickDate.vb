@@ -19,8 +19,9 @@ Public Class frmPickDate
     Function LoadTheForm(ByRef DateFrom As Date, ByRef DateTo As Date, ByVal FromStartDate As Boolean, ByRef MultipleSelected As Boolean, ByRef CallingForm As Form) As Boolean
         Dim bRetcode As Boolean = False
         Try
-            ' Reset both flags so that a reused form does not carry over a previous OK or range.
-            mbOK = False : mbMultiple = False
+            ' Reset both flags so that a reused form does not carry over a previous OK or range; a
+            ' range passed in stays a range until another date is picked.
+            mbOK = False : mbMultiple = MultipleSelected
 
             If MultipleSelected Then
                 MonthCalendar1.SetSelectionRange(DateFrom, DateTo)

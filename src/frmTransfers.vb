@@ -172,7 +172,8 @@ Public Class frmTransfers
                     'dont use blank lines like line 1
                     Dim MySourceTargetName As String = MySourceRow.Cells(4).Value.ToString
                     ' Each restaurant tab's first control must be its grid. If no tab text
-                    ' matches, no grid is found and the row fails.
+                    ' matches, the sender is none of the companies and the row is skipped, as a
+                    ' receiver with no account number is.
                     MyTargetGrid = Nothing
                     For Each MyTabPage As TabPage In TabControl1.TabPages
                         If MyTabPage.Text = MySourceTargetName Then
@@ -181,7 +182,7 @@ Public Class frmTransfers
                     Next
                     ' A failed row stops all later rows, but the credit passes below still run on
                     ' whatever was booked.
-                    If TransferToDataGridView(MySourceRow, MyTargetGrid) = True Then
+                    If MyTargetGrid Is Nothing OrElse TransferToDataGridView(MySourceRow, MyTargetGrid) = True Then
                     Else
                         MsgBox("Error Transfering")
                         Exit For

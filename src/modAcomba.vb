@@ -1541,17 +1541,17 @@ Module modAcomba
     End Enum
 
     ''' <summary>
-    ''' Builds a supplier-account text: the title, "LFACT=12", one line per transaction, then one
-    ''' line per allocation. Both arrays must be assigned. A Nothing TransactionFournisseur raises,
-    ''' and the error is only logged.
+    ''' Builds a supplier-account text in sReturn: the title, "LFACT=12", one line per transaction,
+    ''' then one line per allocation, and returns True. Both arrays must be assigned. A Nothing
+    ''' TransactionFournisseur raises, the error is only logged and False is returned.
     ''' </summary>
-    Public Function MakeACompteFournisseurFile(ByRef CF_Info As CompteFournisseur_struc) As Boolean
+    Public Function MakeACompteFournisseurFile(ByRef CF_Info As CompteFournisseur_struc, ByRef sReturn As String) As Boolean
 
         MakeACompteFournisseurFile = False
         Try
 
 
-            Dim sReturn As String = ""
+            sReturn = ""
 
             sReturn &= CF_Info.TitleAsComment & vbNewLine
 
@@ -1656,6 +1656,7 @@ Module modAcomba
             sReturn &= vbNewLine
             sReturn &= vbNewLine
             sReturn &= vbNewLine
+            MakeACompteFournisseurFile = True
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "MakeACompteFournisseurFile", ex.Message, Erl)

@@ -214,6 +214,7 @@ Module modControls
                 ' the last one stays selected. If none matches, the selection is left as it was.
                 If MyComboBox.Items(iCntr).value.ToString = oValue.ToString Then
                     MyComboBox.SelectedIndex = iCntr
+                    bReturn = True
                 End If
             Next
 
@@ -253,6 +254,8 @@ Module modControls
     End Class
 
     Public Function PopulateCompanyComboBox(ByRef MyComboBox As Object) As Boolean
+        Dim command As OleDbCommand = Nothing
+        Dim row As OleDbDataReader = Nothing
 
         Try
             Dim StrSel As String = ""
@@ -260,8 +263,8 @@ Module modControls
             StrSel &= "FROM     tblCompanies "
             StrSel &= "WHERE  [Company_Name]  is not null "
 
-            Dim command As OleDbCommand = New OleDbCommand(StrSel, db)
-            Dim row As OleDbDataReader = command.ExecuteReader()
+            command = New OleDbCommand(StrSel, db)
+            row = command.ExecuteReader()
 
             ' The list is cleared only after the query has run, so a failing query leaves the old
             ' items in place.
@@ -277,13 +280,16 @@ Module modControls
                 End While
             End If
 
-            row = Nothing
-            command.Dispose()
-            command = Nothing
             Return True
 
         Catch ex As Exception
             Return False
+        Finally
+            ' The reader is closed and the command released on success and on error alike.
+            If row IsNot Nothing Then row.Close()
+            row = Nothing
+            If command IsNot Nothing Then command.Dispose()
+            command = Nothing
         End Try
 
     End Function

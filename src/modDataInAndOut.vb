@@ -527,6 +527,7 @@ Public Module modDataInAndOut
                     End Select
 
 
+                    MyStructure.ClearViewCredentials(iCounter).ID = MakeZeroIfNull(dr("ID").ToString, "")
                     MyStructure.ClearViewCredentials(iCounter).ClearViewSupName = dr("ClearViewSupName").ToString
                     MyStructure.ClearViewCredentials(iCounter).ClearViewUserName = dr("ClearViewUserName").ToString
 
@@ -615,10 +616,9 @@ Public Module modDataInAndOut
 
         Try
 
-            ' Whether this inserts or updates depends on whether a row already exists for the
-            ' current Windows user, not on MyStructure.ID. The update then targets MyStructure.ID.
-            ' Apostrophes in the user name are doubled so it can sit inside the quoted literal.
-            Dim bAddNewRecord As Boolean = GetIDFromSelectStatement("SELECT tblClearViewCredentials.ID, tblClearViewCredentials.WindowsUserName FROM tblClearViewCredentials WHERE (((tblClearViewCredentials.WindowsUserName)='" & Replace(My.User.Name, "'", "''") & "'));") = 0
+            ' ID 0 means the entry has no row yet, so a new one is inserted; any other entry
+            ' updates its own row.
+            Dim bAddNewRecord As Boolean = MyStructure.ID = 0
             Dim sSQL As String = ""
             If bAddNewRecord Then
                 sSQL &= " INSERT INTO tblClearViewCredentials "

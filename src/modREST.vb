@@ -94,30 +94,8 @@ Module modREST
                     goSecurityProtocolType = SecurityProtocolType.Tls
                     Exit Try
                 End If
-
-                If RESTCheck2(SecurityProtocolType.Tls, True, True) Then
-                    gbWebServiceSecure = True : gbCertificateAcceptAny = True
-                    goSecurityProtocolType = SecurityProtocolType.Tls
-                    Exit Try
-                End If
-
-                If RESTCheck2(SecurityProtocolType.Ssl3, True, False) Then
-                    gbWebServiceSecure = True : gbCertificateAcceptAny = False
-                    goSecurityProtocolType = SecurityProtocolType.Ssl3
-                    Exit Try
-                End If
-
-                If RESTCheck2(SecurityProtocolType.Ssl3, True, True) Then
-                    gbWebServiceSecure = True : gbCertificateAcceptAny = True
-                    goSecurityProtocolType = SecurityProtocolType.Ssl3
-                    Exit Try
-                End If
-
-                If RESTCheck2(SecurityProtocolType.SystemDefault, False, True) Then
-                    gbWebServiceSecure = False : gbCertificateAcceptAny = True
-                    goSecurityProtocolType = SecurityProtocolType.SystemDefault
-                    Exit Try
-                End If
+                ' Only TLS with a valid certificate is tried. When no check passes, the settings stay
+                ' as they were: there is no fall back to SSL 3.0, to any certificate or to plain HTTP.
             End If
 
         Catch ex As Exception
@@ -324,9 +302,11 @@ Module modREST
 
                 Dim sqlNames = ""
                 Dim sqlValues = ""
+                ' Names are quoted as identifiers and values as strings, with their backslashes and
+                ' quotes escaped, so the text is stored as given.
                 For Each key In NamesAndValues.Keys
-                    sqlNames = sqlNames & key & ", "
-                    sqlValues = sqlValues & "'" & NamesAndValues.Item(key).ToString.Replace("'", "''") & "', "
+                    sqlNames = sqlNames & "`" & key.Replace("`", "``") & "`, "
+                    sqlValues = sqlValues & "'" & NamesAndValues.Item(key).ToString.Replace("\", "\\").Replace("'", "''") & "', "
                 Next
                 sqlNames = sqlNames.Substring(0, Len(sqlNames) - 2)
                 sqlValues = sqlValues.Substring(0, Len(sqlValues) - 2)
@@ -375,8 +355,9 @@ Module modREST
                 End If
 
                 Dim sqlAll = ""
+                ' Quoted and escaped as in RESTInsert.
                 For Each key In NamesAndValues.Keys
-                    sqlAll = sqlAll & key & " = " & """" & NamesAndValues.Item(key).ToString.Replace("""", """""") & """, "
+                    sqlAll = sqlAll & "`" & key.Replace("`", "``") & "` = '" & NamesAndValues.Item(key).ToString.Replace("\", "\\").Replace("'", "''") & "', "
                 Next
                 sqlAll = sqlAll.Substring(0, Len(sqlAll) - 2)
 

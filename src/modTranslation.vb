@@ -237,7 +237,9 @@ Module modTranslation
 
     Private Sub EnumControls(ctl As Object, sFormName As String)
 
-        SaveMyControlToTable(ctl, sFormName)
+        ' The control is described as TranslateMyControls' list entries are.
+        SaveMyControlToTable(New ControlToTranslate_struc With {.FormName = sFormName, .ParentName = CStr(ReturnParentName(ctl, sFormName)),
+                             .ControlName = CStr(ctl.Name), .English = CStr(ctl.Text), .oObject = ctl}, sFormName)
 
         ' ctl is late bound, so HasChildren and Controls are resolved at run time.
         If ctl.HasChildren Then

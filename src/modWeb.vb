@@ -143,8 +143,9 @@ Module modWeb
             For Each element As HtmlElement In collection
                 Debug.Print("ID: " + element.Id + ", Text: " + element.InnerHtml)
                 ' The contains test is case-sensitive. Every match is clicked, not only the first,
-                ' and an ancestor whose text contains the link text also counts.
-                If element.OuterText.Contains(TextOnLink) Then
+                ' and an ancestor whose text contains the link text also counts. An element with no
+                ' text (Nothing) does not match.
+                If If(element.OuterText, "").Contains(TextOnLink) Then
                     element.InvokeMember("click")
                     ClickMyLink = True
                 Else

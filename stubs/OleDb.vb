@@ -176,6 +176,10 @@ Namespace Global.System.Data.OleDb
                 Return Rows(mRow)(k)
             End Get
         End Property
+
+        ' The result was read in full when the command ran, so closing frees nothing.
+        Public Sub Close()
+        End Sub
     End Class
 
     Public Class OleDbDataAdapter

@@ -112,6 +112,29 @@ Public Class AccountingSummaryTests
             Assert.Equal(Color.LightGreen, Row(f, "2024-03-04").BackColor)
             Assert.Equal(Color.LightGreen, Row(f, "2024-03-05").BackColor)
             Assert.Equal("False", Row(f, "2024-03-06").SubItems(3).Text)
+
+            ' The last day, already exported, is not exported again: the file holds the first.
+            Row(f, "2024-03-04").Selected = True
+            f.MarkAsNotExportedToolStripMenuItem.PerformClick()
+            Row(f, "2024-03-04").Selected = True : Row(f, "2024-03-05").Selected = True
+            Using t As Timer = Answering(DialogResult.No)
+                f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            End Using
+            sFile = IO.File.ReadAllText(IO.Path.Combine(msDir, "GlImport.7101"))
+            Assert.Contains("E240304Vente Clearview - 70001", sFile)
+            Assert.DoesNotContain("E240305", sFile)
+            Assert.Equal("True", Row(f, "2024-03-04").SubItems(3).Text)
+        End Using
+    End Sub
+
+    ' Picking the end of the range with OK keeps both ends.
+    <Fact>
+    Public Sub OkOnThePickedRangeKeepsIt()
+        Using f As New frmAccountingSummary, t As Timer = OnDialog(Sub(d) CType(d, frmPickDate).cmdOk.PerformClick())
+            f.Show()
+            Dim sRange As String = f.lblFrom.Text & "|" & f.txtTo.Text
+            f.cmdTo.PerformClick()
+            Assert.Equal(sRange, f.lblFrom.Text & "|" & f.txtTo.Text)
         End Using
     End Sub
 

@@ -69,8 +69,9 @@ Public Class AdministrationTests
             f.cmdAllowUpdate.PerformClick()
             Assert.Equal("True", ListItem(f, sServerID).SubItems(4).Text)
         End Using
-        Register(msTag & " B")
-        Assert.Equal({msTag & " B", "0"}, {CStr(Site(sID)("SiteName")), CStr(Site(sID)("AllowUpdate"))})
+        ' A backslash in the name is stored as typed.
+        Register(msTag & " B\North")
+        Assert.Equal({msTag & " B\North", "0"}, {CStr(Site(sID)("SiteName")), CStr(Site(sID)("AllowUpdate"))})
     End Sub
 
     <Fact>
@@ -141,6 +142,7 @@ Public Class AdministrationTests
                 f.cmdDelete.PerformClick()
             End Using
             Assert.Null(Site(sNewID))
+            Assert.DoesNotContain(sSiteID, f.lstSites.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
         End Using
     End Sub
 

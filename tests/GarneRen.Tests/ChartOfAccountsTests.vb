@@ -26,6 +26,10 @@ Public Class ChartOfAccountsTests
             f.chkSyvanixHST.Checked = True : f.txtSyvanixHSTDebit.Text = "2320"
             f.txtDeposit1Name2.Text = "Deposits" : f.txtPrefix.Text = "ST41"
             f.chkSales.Checked = True : f.chkMultipleDailyCashDeposits.Checked = True
+            ' Enter in a box does not close the chart.
+            f.txtVisaDebitMobile.Focus()
+            GetType(Form).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Keys.Enter})
+            Assert.True(f.Visible)
             f.cmdSave.PerformClick()
             Assert.NotEqual("0", f.lblID.Text)
         End Using

@@ -94,6 +94,16 @@ Public Class ClearViewSessionTests
         Assert.True(LoadProgramSettings())
         Assert.Equal("https://www.qssweb.com/clearview/mcdsso/mcdsso.aspx|mgr8|pw é;8|Martin-Syvanix", String.Join("|", gsClearViewURL, gsClearViewSUserName, gsClearViewSPassword, gsClearViewSupName))
 
+        ' Cancel leaves the mode as it was.
+        Using f As New frmClearViewSettings
+            AddHandler f.Shown, Sub()
+                                    f.chkMultiUser.Checked = True
+                                    f.cmdCancel.PerformClick()
+                                End Sub
+            f.LoadTheForm(Nothing)
+        End Using
+        Assert.False(gbClearViewMultiUser)
+
         ' Multi-user: the defaults are the INI's; each user's own settings are kept apart.
         SaveSettingsThrough(Sub(f)
                                 f.chkMultiUser.Checked = True

@@ -121,7 +121,8 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub CashSheetLoadsTheFirstSheetOfAWorkbook()
-        Dim sFile As String = WriteWorkbook(IO.Path.Combine(msDir, "cash.xlsx"), "Cash", {New String() {"Store", "Amount"}, New String() {"North", "12.5"}})
+        ' The workbook's first sheet, not the first by name.
+        Dim sFile As String = WriteWorkbook(IO.Path.Combine(msDir, "cash.xlsx"), "Cash", {New String() {"Store", "Amount"}, New String() {"North", "12.5"}}, "Adjustments")
         Using f As New frmCashSheet
             f.txtFile.Text = sFile
             GetType(frmCashSheet).GetMethod("LoadFileToDataGrid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
