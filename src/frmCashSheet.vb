@@ -47,22 +47,15 @@ Public Class frmCashSheet
                 ' The restriction array filters on TABLE_TYPE "TABLE" only; the three Nothing
                 ' entries leave catalog, schema and table name unrestricted.
                 Dim tableRows As DataTable = oCon.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
-                ' The list is sorted by name and holds named ranges too, so the first sheet is the
-                ' first one the workbook itself lists (xl/workbook.xml).
-                Dim sFirstSheet As String
-                Using oZip As Compression.ZipArchive = Compression.ZipFile.OpenRead(txtFile.Text)
-                    sFirstSheet = XDocument.Load(oZip.GetEntry("xl/workbook.xml").Open()).Descendants.First(Function(x) x.Name.LocalName = "sheet").@name & "$"
-                End Using
-                Dim iFirstSheet As Integer = 0
                 For i As Integer = 0 To tableRows.Rows.Count - 1
-                    If tableRows.Rows(i)(2).ToString.Trim("'"c) = sFirstSheet Then iFirstSheet = i
                 Next
 
                 'load the first sheet of the workbook
                 dt = New DataTable()
-                ' Column 2 of the schema row is TABLE_NAME. With no tables listed, Rows(0) throws
-                ' and the error is logged.
-                dtAdapter = New OleDbDataAdapter("select * from [" & tableRows.Rows(iFirstSheet)(2) & "]", oCon)
+                ' Column 2 of the schema row is TABLE_NAME; the list is sorted by name, so the
+                ' workbook's first sheet is looked up. With no tables listed, Rows(0) throws and the
+                ' error is logged.
+                dtAdapter = New OleDbDataAdapter("select * from [" & tableRows.Rows(FirstSheetRow(txtFile.Text, tableRows))(2) & "]", oCon)
                 ' HDR=YES makes the sheet's first row the column names rather than data.
                 dtAdapter.Fill(dt)
                 DataGridView1.DataSource = dt

@@ -53,10 +53,10 @@ Public Class frmTransfers
                 For r As Integer = 0 To dt.Rows.Count - 1
                 Next
                 MyDataTable = New DataTable
-                ' Only the first table the schema lists is read. HDR=YES takes column names from
-                ' the sheet's first row. A workbook with no tables throws here, and the error is
-                ' logged.
-                MyOleDbDataAdapter = New OleDbDataAdapter("select * from [" & dt.Rows(0)(2) & "]", MyOleDbConnection)
+                ' Only the workbook's first sheet is read (the schema lists them by name). HDR=YES
+                ' takes column names from the sheet's first row. A workbook with no tables throws
+                ' here, and the error is logged.
+                MyOleDbDataAdapter = New OleDbDataAdapter("select * from [" & dt.Rows(FirstSheetRow(txtFile.Text, dt))(2) & "]", MyOleDbConnection)
                 MyOleDbDataAdapter.Fill(MyDataTable)
             Else 'from web file
                 If WebFileToDataTable(MyDataTable) = True Then 'convert web data to DataTable

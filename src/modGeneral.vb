@@ -159,6 +159,21 @@ Public Module modGeneral
     End Function
 
     ''' <summary>
+    ''' The row of a workbook's table list (ACE sorts it by name and lists named ranges too) that
+    ''' holds the workbook's first sheet, the first one xl/workbook.xml lists.
+    ''' </summary>
+    Public Function FirstSheetRow(ByVal sWorkbook As String, ByVal dtTables As DataTable) As Integer
+        Dim iRow As Integer = 0
+        Using oZip As Compression.ZipArchive = Compression.ZipFile.OpenRead(sWorkbook)
+            Dim sFirstSheet As String = XDocument.Load(oZip.GetEntry("xl/workbook.xml").Open()).Descendants.First(Function(x) x.Name.LocalName = "sheet").@name & "$"
+            For i As Integer = 0 To dtTables.Rows.Count - 1
+                If dtTables.Rows(i)(2).ToString.Trim("'"c) = sFirstSheet Then iRow = i
+            Next
+        End Using
+        Return iRow
+    End Function
+
+    ''' <summary>
     ''' Writes sText to sPath, replacing the file when bOverwrite is set and appending otherwise.
     ''' The text is written in the Windows ANSI code page (one byte a character, so Acomba's fixed
     ''' columns hold); with "Export all files in ASCII" the accents are dropped and it is plain ASCII.

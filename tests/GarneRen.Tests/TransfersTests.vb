@@ -6,7 +6,7 @@ Public Class TransfersTests
     Inherits NewDatabase
     Private Shared ReadOnly maRows As String()() = {
         New String() {"Date", "Transfer", "Item", "Quantity", "Send Store", "Receive Store", "Unit", "Amount"},
-        New String() {"2024-01-04", "T0", "Buns", "3", "9999 - Not Ours", "Main St", "case", "30"},
+        New String() {"2024-01-04", "T0", "Buns", "3", "1999 - Not Ours", "Main St", "case", "30"},
         New String() {"2024-01-05", "T1", "Buns", "10", "2403 - Main St", "Oak Ave", "case", "100"},
         New String() {"2024-01-05", "T2", "Cups", "5", "2404 - Oak Ave", "Main St", "case", "40"},
         New String() {"2024-01-05", "T3", "Lids", "2", "2403 - Main St", "Elm Rd", "case", "25.5"},
@@ -23,7 +23,7 @@ Public Class TransfersTests
     End Sub
 
     Private Function MakeXlsx() As String
-        Return WriteWorkbook(Path.Combine(msDir, "transfers.xlsx"), "Sheet1", maRows)
+        Return WriteWorkbook(Path.Combine(msDir, "transfers.xlsx"), "Sheet1", maRows, "Notes")
     End Function
 
     Private Function MakeWebPage() As String
@@ -58,7 +58,8 @@ Public Class TransfersTests
     Public Sub TransfersGiveEachRestaurantItsLines(bWeb As Boolean)
         Using f As New frmTransfers
             LoadTransfers(f, If(bWeb, MakeWebPage(), MakeXlsx()), bWeb)
-            ' The first row's sender is none of the companies: it is skipped, the others are booked.
+            ' The first sheet is read, not Notes; the first row's sender, none of the companies, is
+            ' skipped and the others are booked.
             Assert.Equal(5, f.dgTransfers.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
             Assert.Equal("1103|To: Elm Rd|25.50|;1102|To: Oak Ave|110.00|;5000|||25.50;5000|||110.00;1102|From: 2404 - Oak Ave||40.00;5000||40.00|", TabLines(f, "2403 - Main St"))
             Assert.Equal("1101|To: Main St|40.00|;5000|||40.00;1101|From: 2403 - Main St||110.00;5000||110.00|", TabLines(f, "2404 - Oak Ave"))
