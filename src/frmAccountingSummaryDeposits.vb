@@ -245,6 +245,7 @@ Public Class frmAccountingSummaryDeposits
             WriteToErrorLog(msModuleName, "LoadTheDonationList", ex.Message, 0)
         Finally
             Cursor = Cursors.Default
+            If rsData IsNot Nothing Then rsData.Close()
             rsData = Nothing
             cmdGetData.Dispose()
             cmdGetData = Nothing

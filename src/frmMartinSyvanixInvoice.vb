@@ -122,6 +122,7 @@ Public Class frmMartinSyvanixInvoice
             WriteToErrorLog(msModuleName, "LoadTheList", ex.Message, i)
         Finally
             Me.Cursor = Cursors.Default
+            If cRead IsNot Nothing Then cRead.Close()
             cRead = Nothing
             cmd.Dispose()
             cmd = Nothing

@@ -92,10 +92,14 @@ Public Class frmTransfers
             If txtFile.Text.Trim <> "" Then
                 If System.IO.File.Exists(txtFile.Text) = True Then
                     Dim sText As String = File.ReadAllText(txtFile.Text)
-                    ' Navigating to a blank page and pumping messages makes Document available
-                    ' before its body is replaced.
+                    ' Navigating to a blank page and pumping messages, until its body is there or
+                    ' giSecondsToWaitForWebPage have passed, makes Document available before its
+                    ' body is replaced.
                     WebBrowser1.Navigate("about:blank")
-                    My.Application.DoEvents()
+                    Dim dStartTime As Date = Now
+                    Do
+                        My.Application.DoEvents()
+                    Loop Until (WebBrowser1.Document IsNot Nothing AndAlso WebBrowser1.Document.Body IsNot Nothing) OrElse DateDiff(DateInterval.Second, dStartTime, Now) > giSecondsToWaitForWebPage
                     WebBrowser1.Document.Body.InnerHtml = sText
                     Wait(3)
                     Dim iRows As Integer = WebBrowser1.Document.Body.GetElementsByTagName("tr").Count

@@ -884,17 +884,18 @@ Module modAcomba
                 Dim dDebit As Double
                 Dim dCredit As Double
                 Dim sAccount As String = ""
-                ' When any line was credited, the closing line debits Deposit1_Debit for the whole
-                ' dRunningSum. Otherwise it credits Deposit1_Credit. With Visa 300 and Interac 120
-                ' credited and dRunningSum starting at 0, the closing debit is 420.
-                If dCreditTotal > 0 Then
-                    dDebit = dRunningSum
+                ' The closing line levels the entry: when the credited lines outweigh the debited
+                ' ones it debits Deposit1_Debit for the difference, otherwise it credits
+                ' Deposit1_Credit. With Visa 300 and Interac 120 credited, the closing debit is 420;
+                ' with Interac 500 debited instead, the closing credit is 200.
+                If dCreditTotal > dDebitTotal Then
+                    dDebit = dCreditTotal - dDebitTotal
                     dCredit = 0
                     sAccount = MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.Deposit1_Debit
 
                 Else
                     dDebit = 0
-                    dCredit = dRunningSum
+                    dCredit = dDebitTotal - dCreditTotal
                     sAccount = MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.Deposit1_Credit
 
                 End If

@@ -1180,6 +1180,7 @@ Public Module modDataInAndOut
                 sSQL &= "  , [Deposit1_Debit] "
                 sSQL &= "  , [Deposit1_Name] "
                 sSQL &= "  , [Deposit1_Name2] "
+                sSQL &= "  , [Deposit1_Check] "
                 sSQL &= "  , [Difference_Credit] "
                 sSQL &= "  , [Difference_Debit] "
                 sSQL &= "  , [Difference_Name] "
@@ -1307,6 +1308,7 @@ Public Module modDataInAndOut
                 sSQL &= "  , @Deposit1_Debit "
                 sSQL &= "  , @Deposit1_Name "
                 sSQL &= "  , @Deposit1_Name2 "
+                sSQL &= "  , @Deposit1_Check "
                 sSQL &= "  , @Difference_Credit "
                 sSQL &= "  , @Difference_Debit "
                 sSQL &= "  , @Difference_Name "
@@ -1436,6 +1438,7 @@ Public Module modDataInAndOut
                 sSQL &= "  , [Deposit1_Debit] = @Deposit1_Debit   "
                 sSQL &= "  , [Deposit1_Name] = @Deposit1_Name   "
                 sSQL &= "  , [Deposit1_Name2] = @Deposit1_Name2   "
+                sSQL &= "  , [Deposit1_Check] = @Deposit1_Check   "
                 sSQL &= "  , [Difference_Credit] = @Difference_Credit   "
                 sSQL &= "  , [Difference_Debit] = @Difference_Debit   "
                 sSQL &= "  , [Difference_Name] = @Difference_Name   "
@@ -1570,6 +1573,7 @@ Public Module modDataInAndOut
             cmdDB.Parameters.AddWithValue("@Deposit1_Debit", ObjectToDatabase(MyStructure.Deposit1_Debit, False, False, False))
             cmdDB.Parameters.AddWithValue("@Deposit1_Name", ObjectToDatabase(MyStructure.Deposit1_Name, False, False, False))
             cmdDB.Parameters.AddWithValue("@Deposit1_Name2", ObjectToDatabase(MyStructure.Deposit1_Name2, False, False, False))
+            cmdDB.Parameters.AddWithValue("@Deposit1_Check", ObjectToDatabase(MyStructure.Deposit1_Check, False, False, False))
             cmdDB.Parameters.AddWithValue("@Difference_Credit", ObjectToDatabase(MyStructure.DifferenceCredit, False, False, False))
             cmdDB.Parameters.AddWithValue("@Difference_Debit", ObjectToDatabase(MyStructure.DifferenceDebit, False, False, False))
             cmdDB.Parameters.AddWithValue("@Difference_Name", ObjectToDatabase(MyStructure.DifferenceDescription, False, False, False))

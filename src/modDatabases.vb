@@ -496,9 +496,10 @@ Public Module modDatabases
                 If p.Value Is Nothing Then
                     sModification = "''"
                 Else
+                    sModification = p.Value.ToString
                     If IsNumeric(p.Value) Then
                     Else
-                        If p.Value = "" Then
+                        If p.Value.ToString = "" Then
                             sModification = "''"
                         End If
                     End If
@@ -534,7 +535,7 @@ Public Module modDatabases
                 If IsNumeric(oValue) Then
                     oReturn = oValue
                 Else
-                    If oValue = "" Then
+                    If oValue.ToString = "" Then
                         If DoubleQuoteBlanks Then
                             oReturn = """" & """" & """"
                         Else
@@ -775,7 +776,7 @@ Public Module modDatabases
             MyCommand = MyCommand & " SELECT * "
             MyCommand = MyCommand & " FROM tblAccountingSummary  "
 
-            MyCommand = MyCommand & " WHERE (((tblAccountingSummary.tblCompanies_ID) = " & CompanyID & ") AND ((tblAccountingSummary.Entry_Date) = #" & dDate & "#)) "
+            MyCommand = MyCommand & " WHERE (((tblAccountingSummary.tblCompanies_ID) = " & CompanyID & ") AND ((tblAccountingSummary.Entry_Date) = #" & Format(dDate, "yyyy-MM-dd HH:mm:ss") & "#)) "
 
 
             cmd = New OleDbCommand(MyCommand, db)
@@ -1235,9 +1236,9 @@ Public Module modDatabases
         Try
 
             Dim sCommand As String = ""
-            sCommand += " INSERT INTO tblCompanies "
-            sCommand += "  ([Company_Name], [Unique_Number], [Reference_Number], [Clearview_Name], [Path_Import], [Path_Export] )"
-            sCommand += " VALUES (@Company_Name, @Unique_Number, @Reference_Number, @Clearview_Name, @Path_Import, @Path_Export) "
+            sCommand += " INSERT INTO tblFieldSelector "
+            sCommand += "  ([Field_Name], [English_Description], [French_Description], [Selected] )"
+            sCommand += " VALUES (@Field_Name, @English_Description, @French_Description, @Selected) "
 
             MyCommand = New OleDbCommand(sCommand, db)
 

@@ -128,7 +128,7 @@ Module modREST
                 Dim sRow = ""
                 For iRow As Integer = 0 To dt.Rows.Count - 1
                     Dim sCol = sRow
-                    For iCol = 1 To dt.Columns.Count - 1
+                    For iCol = 0 To dt.Columns.Count - 1
                         sCol = sCol & dt.Rows(iRow).Item(iCol).ToString & "^%^%"
                     Next
                     sCol = sCol.Substring(0, Len(sCol) - 4)
@@ -534,8 +534,6 @@ Module modREST
     Function RESTGetToDataTable(sURL As String) As DataTable
         Dim Results As DataTable = New DataTable()
         Try
-            sURL = "http://sugarcrm.zaldatia.com/rest/info.php?uid=1"
-
             Dim myUri As String = sURL
             Using oRESTClient As WebClient = New WebClient()
                 If gbWebServiceSecure <> 0 Then

@@ -257,10 +257,8 @@ Module modTranslation
         Try
             ' handle all control
 
-            If ConnectToDatabase(db, "") Then
-
-            Else
-                ' error connecting the database
+            If Not ConnectToTranslationDatabase(dbTransaltion) Then
+                Exit Function
             End If
             Dim sSql As String = ""
 
@@ -369,6 +367,7 @@ Module modTranslation
         Catch ex As Exception
             Debug.Print(ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Close()
             dr = Nothing
             MyCommand.Dispose()
             MyCommand = Nothing

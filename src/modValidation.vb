@@ -9,7 +9,7 @@ Module modValidation
             If IsNumeric(oValue) Then
                 MakeZeroIfNull = CDbl(oValue)
             Else
-                If ValueIfNull <> "" Then
+                If CStr(ValueIfNull) <> "" Then
                     MakeZeroIfNull = ValueIfNull
                 Else
                     MakeZeroIfNull = 0

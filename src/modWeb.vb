@@ -168,7 +168,7 @@ Module modWeb
             ' the link text.
             For Each iElement As HtmlElement In ElementsOnPage.Children
                 Debug.Print("ID: " + iElement.Id + ", Text: " + iElement.InnerHtml)
-                If iElement.OuterText.Contains(TextOnLink) Then
+                If If(iElement.OuterText, "").Contains(TextOnLink) Then
                     iElement.InvokeMember("click")
                     FinMySubItem = True
                 Else

@@ -151,6 +151,26 @@ Public Class AccountingSummaryTests
         End Using
     End Sub
 
+    ' Interac debited (no credit account) and Visa credited: the deposit line levels the entry.
+    <Fact>
+    Public Sub ADepositEntryWithDebitedAndCreditedLinesBalances()
+        Dim lCompany As Long = NewCompany("70006", 76, New ChartOfAccount_struc With {.Prefix = "QC",
+            .Interac_Check = True, .Interac_Debit = "10200", .Interac_Name = "Interac", .Visa_Check = True, .Visa_Credit = "10300", .Visa_Name = "Visa",
+            .Deposit1_Debit = "10000", .Deposit1_Credit = "10001", .Deposit1_Name = "Deposit"})
+        NewDay(lCompany, "2024-03-09", {"Sales_Total", 800, "Sales_Interac", 500, "Sales_Visa", 300})
+        Using f As frmAccountingSummary = OpenList("70006")
+            Row(f, "2024-03-09").Selected = True
+            f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            Assert.Equal(Text(
+                "Exportation pour 70006 - Store 70006",
+                "LGL7",
+                "E240309Depot Clearview - 70006",
+                "X  10200QCInterac                       500.00         ",
+                "X  10300QCVisa                                   300.00",
+                "X  10001QCDeposit                                200.00"), IO.File.ReadAllText(IO.Path.Combine(msDir, "GlImport.7601")))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub GiftCardsOnlyExportsTheNetGiftCardEntry()
         Dim lCompany As Long = NewCompany("70002", 72, New ChartOfAccount_struc With {.chkSales = True, .chkGiftCardsOnly = True, .Prefix = "QC",

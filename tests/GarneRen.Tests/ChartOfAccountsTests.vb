@@ -24,7 +24,7 @@ Public Class ChartOfAccountsTests
             f.chkVisaMobile.Checked = True : f.txtVisaDebitMobile.Text = "1010" : f.txtVisaCreditMobile.Text = "4010" : f.txtVisaNameMobile.Text = "Visa mobile"
             f.chkPST.Checked = True : f.txtPSTCredit.Text = "2310"
             f.chkSyvanixHST.Checked = True : f.txtSyvanixHSTDebit.Text = "2320"
-            f.txtDeposit1Name2.Text = "Deposits" : f.txtPrefix.Text = "ST41"
+            f.txtDeposit1Name2.Text = "Deposits" : f.txtPrefix.Text = "ST41" : f.chkDeposit1.Checked = True
             f.chkSales.Checked = True : f.chkMultipleDailyCashDeposits.Checked = True
             ' Enter in a box does not close the chart.
             f.txtVisaDebitMobile.Focus()
@@ -47,6 +47,7 @@ Public Class ChartOfAccountsTests
             Assert.True(f.chkSyvanixHST.Checked)
             Assert.Equal("2320", f.txtSyvanixHSTDebit.Text)
             Assert.Equal("Deposits", f.txtDeposit1Name2.Text)
+            Assert.True(f.chkDeposit1.Checked)
             Assert.Equal("ST41", f.txtPrefix.Text)
             Assert.True(f.chkMultipleDailyCashDeposits.Checked)
         End Using
