@@ -312,6 +312,7 @@ Public Class frmAccountingSummary
             WriteToErrorLog(msModuleName, "LoadTheList", ex.Message, I)
         Finally
             Me.Cursor = Cursors.Default
+            If drDataRecords IsNot Nothing Then drDataRecords.Close()
             drDataRecords = Nothing
             cmdDatabaseReadOleDb.Dispose()
             cmdDatabaseReadOleDb = Nothing

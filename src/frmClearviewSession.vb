@@ -429,7 +429,6 @@ Public Class frmClearviewSession
                 End If
 
             End If
-            bAns = True
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "GetToMcWeb", ex.Message, Erl())
         End Try

@@ -134,6 +134,7 @@ Public Class frmExportedToAcomba
         Finally
             ' The cursor is restored even when the query or folder scan throws.
             Cursor = Cursors.Default
+            If MyTxnDR IsNot Nothing Then MyTxnDR.Close()
             MyTxnDR = Nothing
             MyTxn.Dispose()
             MyTxn = Nothing
@@ -193,11 +194,16 @@ Public Class frmExportedToAcomba
 
             If ConfirmDeletion("") Then
 
-                ' An exception on one file ends the loop, so later checked files are kept and the
-                ' list is not reloaded.
+                ' A file that cannot be deleted is logged and shown; the later checked files are
+                ' still deleted and the list is reloaded.
                 For Each itmX As ListViewItem In ListView1.Items
                     If itmX.Checked Then
-                        System.IO.File.Delete(itmX.SubItems(2).Text)
+                        Try
+                            System.IO.File.Delete(itmX.SubItems(2).Text)
+                        Catch exFile As System.Exception
+                            WriteToErrorLog(msModuleName, "cmdDelete_Click", exFile.Message, Erl)
+                            MsgBox(exFile.Message)
+                        End Try
                     End If
                 Next
 

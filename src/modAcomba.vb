@@ -1478,6 +1478,7 @@ Module modAcomba
             WriteToErrorLog(msModuleName, "SumOfDonation", ex.Message, Erl)
 
         Finally
+            If dr IsNot Nothing Then dr.Close()
             cmd.Dispose()
             cmd = Nothing
 

@@ -115,12 +115,13 @@ Module modControls
             Else
                 Dim frmParent As Windows.Forms.Form = MyForm.MdiParent
 
-                ' Make sure it is not out of bounds
-                If MyForm.Top < 0 Or MyForm.Top + MyForm.Height > frmParent.Bounds.Bottom Then MyForm.Top = CInt((frmParent.Bounds.Bottom - MyForm.Height) / 2)
+                ' Make sure it is not out of bounds. A child's position is measured inside the
+                ' parent's client area, so it is held against the client size.
+                If MyForm.Top < 0 Or MyForm.Top + MyForm.Height > frmParent.ClientSize.Height Then MyForm.Top = CInt((frmParent.ClientSize.Height - MyForm.Height) / 2)
                 ' A horizontal overflow also forces Top to 0, which replaces any vertical centring
-                ' done just above. Example: parent right edge 1000 and width 400 give Left 300.
-                If MyForm.Left < 0 Or MyForm.Left + MyForm.Width > frmParent.Bounds.Right Then
-                    MyForm.Left = CInt((frmParent.Bounds.Right - MyForm.Width) / 2)
+                ' done just above. Example: client width 1000 and width 400 give Left 300.
+                If MyForm.Left < 0 Or MyForm.Left + MyForm.Width > frmParent.ClientSize.Width Then
+                    MyForm.Left = CInt((frmParent.ClientSize.Width - MyForm.Width) / 2)
                     MyForm.Top = 0
                 End If
             End If
@@ -283,6 +284,7 @@ Module modControls
             Return True
 
         Catch ex As Exception
+            WriteToErrorLog(msModuleName, "PopulateCompanyComboBox", ex.Message, Erl())
             Return False
         Finally
             ' The reader is closed and the command released on success and on error alike.

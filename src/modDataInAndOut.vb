@@ -405,6 +405,7 @@ Public Module modDataInAndOut
         Catch ex As Exception
             Debug.Print(ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Close()
             cmdDB.Dispose()
             cmdDB = Nothing
             dr = Nothing
@@ -935,6 +936,7 @@ Public Module modDataInAndOut
         Catch ex As Exception
             Debug.Print(ex.Message)
         Finally
+            If dr IsNot Nothing Then dr.Close()
             cmdDB.Dispose()
             cmdDB = Nothing
             dr = Nothing

@@ -597,6 +597,7 @@ Public Module modDatabases
             Debug.Print(ex.Message)
         Finally
             'CLOSE CONNECTION TO DATABASE AND an OBJECT MEMORY CLEAN UP
+            If dr IsNot Nothing Then dr.Close()
             cmd.Dispose()
             cmd = Nothing
             dr = Nothing
@@ -792,6 +793,7 @@ Public Module modDatabases
             Debug.Print(ex.Message)
         Finally
             'CLOSE CONNECTION TO DATABASE AND an OBJECT MEMORY CLEAN UP
+            If dr IsNot Nothing Then dr.Close()
             cmd.Dispose()
             cmd = Nothing
             dr = Nothing
@@ -866,6 +868,7 @@ Public Module modDatabases
             WriteToErrorLog(msModuleName, "GetApplicationVersion", ex.Message, Erl)
         Finally
             'CLOSE CONNECTION TO DATABASE AND an OBJECT MEMORY CLEAN UP
+            If dr IsNot Nothing Then dr.Close()
             cmd.Dispose()
             cmd = Nothing
             dr = Nothing
@@ -1222,6 +1225,7 @@ Public Module modDatabases
             AddTotblFieldSelector("AAAAAA", "AAAAA", "AAAAA", True)
             AddTotblFieldSelector("AAAAAA", "AAAAA", "AAAAA", True)
             AddTotblFieldSelector("AAAAAA", "AAAAA", "AAAAA", True)
+            bReturn = True
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "PopulatetblFieldSelector", ex.Message, Erl)

@@ -59,6 +59,7 @@ Module modTranslation
                     End If
                 End If
             End If
+            TranslateMyControl = True
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "TranslateMyControl", ex.Message, Erl())
@@ -180,14 +181,15 @@ Module modTranslation
     End Function
 
     ''' <summary>
-    ''' MyCommand is replaced here by a new command, so the caller's Finally disposes this one.
-    ''' Success requires GetIdFromCommand to return more than zero.
+    ''' MyCommand is released and replaced here by a new command, so the caller's Finally disposes
+    ''' the last one. Success requires GetIdFromCommand to return more than zero.
     ''' </summary>
     Private Function WriteControlToDatabase(ByRef MyCommand As OleDbCommand, sSql As String, sFormName As String,
                                             sParentname As String, sControlName As String, sEnglish As String) As Boolean
         WriteControlToDatabase = False
 
         Try
+            If MyCommand IsNot Nothing Then MyCommand.Dispose()
             MyCommand = New OleDbCommand(sSql, dbTransaltion)
             MyCommand.Parameters.AddWithValue("@FormName", sFormName)
             MyCommand.Parameters.AddWithValue("@ParentName", sParentname)
@@ -215,6 +217,7 @@ Module modTranslation
                 ' write to the database
                 SaveMyControlToTable(myControl, sFormName)
             Next
+            TranslateMyControls = True
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "FormControlsToTranslationTable", ex.Message, Erl())
         End Try
@@ -229,6 +232,7 @@ Module modTranslation
             For Each ctl As Control In MyForm.Controls
                 EnumControls(ctl, MyForm.Name)
             Next
+            TranslateMyForm = True
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "FormControlsToTranslationTable", ex.Message, Erl())
         End Try

@@ -142,7 +142,7 @@ Module modValidation
     End Function
 
     Function MakeBlankIfNull(ByVal oValue As Object, Optional ByVal ValueIfNull As Object = "") As String
-        MakeBlankIfNull = ""
+        MakeBlankIfNull = ValueIfNull
         Try
             If oValue Is Nothing Then
             Else
