@@ -127,6 +127,23 @@ Public Class AccountingSummaryTests
         End Using
     End Sub
 
+    ' A day whose deposits do not add up fails: no file, and the day before it stays unexported.
+    <Fact>
+    Public Sub AFailedDayWritesNothingAndFlagsNothing()
+        Dim oChart As ChartOfAccount_struc = DepositsAndSalesChart()
+        oChart.chkSales = False
+        Dim lCompany As Long = NewCompany("70007", 77, oChart)
+        NewDay(lCompany, "2024-03-05", {"Sales_Total", 100}, 100)
+        NewDay(lCompany, "2024-03-06", {"Sales_Total", 800}, 780)
+        Using f As frmAccountingSummary = OpenList("70007"), t As Timer = Answering(DialogResult.OK)
+            Row(f, "2024-03-05").Selected = True : Row(f, "2024-03-06").Selected = True
+            f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            f.cmdRefresh.PerformClick()
+            Assert.Empty(IO.Directory.GetFiles(msDir, "GlImport.*"))
+            Assert.Equal("False", Row(f, "2024-03-05").SubItems(3).Text)
+        End Using
+    End Sub
+
     ' Picking the end of the range with OK keeps both ends.
     <Fact>
     Public Sub OkOnThePickedRangeKeepsIt()
