@@ -53,6 +53,14 @@ Public Class AccountingSummaryTests
         Return f.ListView1.Items.Cast(Of ListViewItem).FirstOrDefault(Function(o) o.SubItems(5).Text = sDate)
     End Function
 
+    ' Selects the days and exports them as one file.
+    Private Sub ExportDays(f As frmAccountingSummary, ParamArray aDates As String())
+        For Each sDate As String In aDates
+            Row(f, sDate).Selected = True
+        Next
+        f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+    End Sub
+
     ' Deposits in one entry (two cash deposits, cards credited, mobile cards on their own
     ' accounts), sales in another (PST debited on its account, so a difference line levels it).
     Private Function DepositsAndSalesChart() As ChartOfAccount_struc
@@ -81,8 +89,7 @@ Public Class AccountingSummaryTests
             Assert.Equal(4, f.ListView1.Items.Count)
             Assert.Equal(Color.Yellow, Row(f, "2024-03-06").BackColor)
             Assert.Equal(Color.LightPink, Row(f, "2024-03-07").BackColor)
-            Row(f, "2024-03-04").Selected = True : Row(f, "2024-03-05").Selected = True
-            f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            ExportDays(f, "2024-03-04", "2024-03-05")
             Dim sFile As String = IO.File.ReadAllText(IO.Path.Combine(msDir, "GlImport.7102"))
             Assert.Equal(Text(
                 "Exportation pour 70001 - Store 70001",
@@ -116,9 +123,8 @@ Public Class AccountingSummaryTests
             ' The last day, already exported, is not exported again: the file holds the first.
             Row(f, "2024-03-04").Selected = True
             f.MarkAsNotExportedToolStripMenuItem.PerformClick()
-            Row(f, "2024-03-04").Selected = True : Row(f, "2024-03-05").Selected = True
             Using t As Timer = Answering(DialogResult.No)
-                f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+                ExportDays(f, "2024-03-04", "2024-03-05")
             End Using
             sFile = IO.File.ReadAllText(IO.Path.Combine(msDir, "GlImport.7101"))
             Assert.Contains("E240304Vente Clearview - 70001", sFile)
@@ -136,8 +142,7 @@ Public Class AccountingSummaryTests
         NewDay(lCompany, "2024-03-05", {"Sales_Total", 100}, 100)
         NewDay(lCompany, "2024-03-06", {"Sales_Total", 800}, 780)
         Using f As frmAccountingSummary = OpenList("70007"), t As Timer = Answering(DialogResult.OK)
-            Row(f, "2024-03-05").Selected = True : Row(f, "2024-03-06").Selected = True
-            f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            ExportDays(f, "2024-03-05", "2024-03-06")
             f.cmdRefresh.PerformClick()
             Assert.Empty(IO.Directory.GetFiles(msDir, "GlImport.*"))
             Assert.Equal("False", Row(f, "2024-03-05").SubItems(3).Text)
@@ -162,8 +167,7 @@ Public Class AccountingSummaryTests
         Dim lCompany As Long = NewCompany("70005", 75, DepositsAndSalesChart())
         NewDay(lCompany, "2024-03-05", {"Sales_Total", 789.93, "Sales_Product", 789.93}, 481.96, 307.97)
         Using f As frmAccountingSummary = OpenList("70005"), t As Timer = Answering(DialogResult.OK)
-            Row(f, "2024-03-05").Selected = True
-            f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            ExportDays(f, "2024-03-05")
             Assert.Contains("E240305Depot Clearview - 70005", IO.File.ReadAllText(IO.Directory.GetFiles(msDir, "GlImport.*").Single))
         End Using
     End Sub
@@ -176,8 +180,7 @@ Public Class AccountingSummaryTests
             .Deposit1_Debit = "10000", .Deposit1_Credit = "10001", .Deposit1_Name = "Deposit"})
         NewDay(lCompany, "2024-03-09", {"Sales_Total", 800, "Sales_Interac", 500, "Sales_Visa", 300})
         Using f As frmAccountingSummary = OpenList("70006")
-            Row(f, "2024-03-09").Selected = True
-            f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            ExportDays(f, "2024-03-09")
             Assert.Equal(Text(
                 "Exportation pour 70006 - Store 70006",
                 "LGL7",
@@ -198,8 +201,7 @@ Public Class AccountingSummaryTests
         Assert.True(SaveMyAccountingSummaryDonation(New AccountingSummaryDonation_struc With {.tblAccountingSummary_ID = ID, .Description = "CARTE CADEAU", .Cashier = "Bo", .CashNumber = "1", .Total = 20}))
         Assert.True(SaveMyAccountingSummaryDonation(New AccountingSummaryDonation_struc With {.tblAccountingSummary_ID = ID, .Description = "RMHC", .Cashier = "Bo", .CashNumber = "1", .Total = 5}))
         Using f As frmAccountingSummary = OpenList("70002")
-            Row(f, "2024-03-08").Selected = True
-            f.ExportSelectedAsOneFileToolStripMenuItem.PerformClick()
+            ExportDays(f, "2024-03-08")
             Assert.Equal(Text(
                 "Exportation pour 70002 - Store 70002",
                 "LGL7",
