@@ -1,6 +1,6 @@
 Imports System.Drawing
 
-' Issue 5: the Accounting Summary list, export to Acomba, mark, delete and deposits viewer, on days
+' The Accounting Summary list, export to Acomba, mark, delete and deposits viewer, on days
 ' stored through the program's own Save functions.
 Public Class AccountingSummaryTests
     Inherits NewDatabase

@@ -1,4 +1,4 @@
-' Issue 9: administration (J26-J33) and language (J2), against an in-process stand-in server whose
+' Administration and language, against an in-process stand-in server whose
 ' REST pages (the licence server) run on the MariaDB that stubs/stand-ins starts.
 Public Class AdministrationTests
     Inherits NewDatabase
@@ -30,7 +30,7 @@ Public Class AdministrationTests
         MyBase.Dispose()
     End Sub
 
-    ' J27: the site name typed, an ID generated when there is none yet, then Register; the unique ID.
+    ' The site name typed, an ID generated when there is none yet, then Register; the unique ID.
     Private Function Register(sSiteName As String) As String
         Using f As New frmAdministration, t As Timer = Answering(DialogResult.OK)
             f.Show()
@@ -230,7 +230,7 @@ Public Class AdministrationTests
         Assert.Equal("", GetSetting("GarneRen", "FormPosition", "frmAdministration_Top", ""))
     End Sub
 
-    ' J2: a French caption replaces the English one; a blank French cell keeps the caption.
+    ' A French caption replaces the English one; a blank French cell keeps the caption.
     <Fact>
     Public Sub LanguageSwitchesToFrenchAndBack()
         Using f As New frmMain, g As New GroupBox With {.Name = "GroupBox1", .Text = "Files"}

@@ -1,7 +1,7 @@
-' Issue 7: the ClearView fetches through frmClearViewNavigator.LoadTheForm (J4 stores, J8 days with
-' their deposits and donations, J15 Syvanix invoices with their tax and category lines) against an
-' in-process stand-in server with its own data, signed in once for the class; the month names of the
-' pages; the Syvanix export (J16).
+' The ClearView fetches through frmClearViewNavigator.LoadTheForm (stores, days with their deposits
+' and donations, Syvanix invoices with their tax and category lines) against an in-process stand-in
+' server with its own data, signed in once for the class; the month names of the pages; the Syvanix
+' export.
 Public Class ClearViewFetchTests
     Inherits NewDatabase
     Implements IClassFixture(Of ClearViewFetchTests.SignedIn)

@@ -1,6 +1,5 @@
-' Issue 6: the ClearView session (J21) through frmClearviewSession's own code, on the WebBrowser
-' stand-in against an in-process stand-in server with its own data; the settings (J20); the MFA
-' card (J22).
+' The ClearView session through frmClearviewSession's own code, on the WebBrowser stand-in against
+' an in-process stand-in server with its own data; the settings; the MFA card.
 Public Class ClearViewSessionTests
     Inherits NewDatabase
     Implements IDisposable

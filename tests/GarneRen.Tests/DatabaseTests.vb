@@ -1,4 +1,4 @@
-' Issue 3: the program's data functions on the Jet/ACE stand-in (stubs/OleDb.vb). Each test gets
+' The program's data functions on the Jet/ACE stand-in (stubs/OleDb.vb). Each test gets
 ' a new data.db and translation.db built by VerifyDatabase.
 Public Class DatabaseTests
     Inherits NewDatabase
