@@ -157,11 +157,11 @@ Public Class frmAcombaCompanyEditor
 
     Private Sub cmdImportPath_Click(sender As Object, e As EventArgs) Handles cmdImportPath.Click
 
-        BrowseMyFolder2(Me.FolderBrowserDialog1, Me.txtImportPath.Text)
+        BrowseMyFolder(Me.FolderBrowserDialog1, Me.txtImportPath.Text)
 
     End Sub
 
     Private Sub cmdExportPath_Click(sender As Object, e As EventArgs) Handles cmdExportPath.Click
-        BrowseMyFolder2(Me.FolderBrowserDialog1, Me.txtExportPath.Text)
+        BrowseMyFolder(Me.FolderBrowserDialog1, Me.txtExportPath.Text)
     End Sub
 End Class

@@ -334,8 +334,8 @@ Module modAcomba
                 Else
                     If MyAccountingSummaryStructure.OverShort < 0 Then
                         ' x - x - x negates the value, so -4.20 becomes 4.20.
-                        Dim dThisForRise As Double = MyAccountingSummaryStructure.OverShort - MyAccountingSummaryStructure.OverShort - MyAccountingSummaryStructure.OverShort
-                        If BuildSingleRow(MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.OverShort_Credit, sPrefix & MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.OverShort_Name, 0, dThisForRise, sSingleRowReturned) Then
+                        Dim dShortage As Double = MyAccountingSummaryStructure.OverShort - MyAccountingSummaryStructure.OverShort - MyAccountingSummaryStructure.OverShort
+                        If BuildSingleRow(MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.OverShort_Credit, sPrefix & MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.OverShort_Name, 0, dShortage, sSingleRowReturned) Then
                             sReturn &= sSingleRowReturned
                         End If
                     End If
@@ -1092,10 +1092,10 @@ Module modAcomba
                 Else
                     If MyAccountingSummaryStructure.OverShort < 0 Then
                         ' x - x - x negates the value, so -4.20 becomes 4.20.
-                        Dim dThisForRise As Double = MyAccountingSummaryStructure.OverShort - MyAccountingSummaryStructure.OverShort - MyAccountingSummaryStructure.OverShort
-                        If BuildSingleRow(MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.OverShort_Debit, sPrefix & MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.OverShort_Name, dThisForRise, 0, sSingleRowReturned) Then
+                        Dim dShortage As Double = MyAccountingSummaryStructure.OverShort - MyAccountingSummaryStructure.OverShort - MyAccountingSummaryStructure.OverShort
+                        If BuildSingleRow(MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.OverShort_Debit, sPrefix & MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.OverShort_Name, dShortage, 0, sSingleRowReturned) Then
                             sReturn &= sSingleRowReturned
-                            dDebitTotal += dThisForRise
+                            dDebitTotal += dShortage
                         End If
                     End If
                 End If
@@ -1956,11 +1956,11 @@ Module modAcomba
                 sSingleLine &= "X" & (Space(7) & sAccount).Substring((Space(7) & sAccount).Length - 7)
                 ' Padded with 30 spaces and cut to 29. Longer descriptions lose their tail,
                 ' including a prefix plus name plus " Mobile".
-                sSingleLine &= (sDescription.ToString & Space(30)).Substring(0, 29)
+                sSingleLine &= (sDescription & Space(30)).Substring(0, 29)
                 ' Amounts must fit in 9 characters, up to 999999.99, or -99999.99 with its sign.
                 ' Longer text keeps only its last 9 characters.
-                sSingleLine &= (Space(9) & sDebitString.ToString).Substring((Space(9) & sDebitString.ToString).Length - 9)
-                sSingleLine &= (Space(9) & sCreditstring.ToString).Substring((Space(9) & sCreditstring.ToString).Length - 9) & vbNewLine
+                sSingleLine &= (Space(9) & sDebitString).Substring((Space(9) & sDebitString).Length - 9)
+                sSingleLine &= (Space(9) & sCreditstring).Substring((Space(9) & sCreditstring).Length - 9) & vbNewLine
 
                 sReturn = sSingleLine
                 BuildSingleRow = True
@@ -2014,9 +2014,9 @@ Module modAcomba
 
 
                 sSingleLine &= "X" & (Space(7) & sAccount).Substring((Space(7) & sAccount).Length - 7)
-                sSingleLine &= (sDescription.ToString & Space(30)).Substring(0, 29)
-                sSingleLine &= (Space(9) & sDebitString.ToString).Substring((Space(9) & sDebitString.ToString).Length - 9)
-                sSingleLine &= (Space(9) & sCreditstring.ToString).Substring((Space(9) & sCreditstring.ToString).Length - 9) & vbNewLine
+                sSingleLine &= (sDescription & Space(30)).Substring(0, 29)
+                sSingleLine &= (Space(9) & sDebitString).Substring((Space(9) & sDebitString).Length - 9)
+                sSingleLine &= (Space(9) & sCreditstring).Substring((Space(9) & sCreditstring).Length - 9) & vbNewLine
 
                 sReturn = sSingleLine
                 BuildSingleRow2 = True

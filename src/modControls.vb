@@ -140,7 +140,7 @@ Module modControls
             WriteToErrorLog(msModuleName, "SaveFormPosition", ex.Message, Erl())
         End Try
     End Sub
-    Public Sub ExpandColapsAllNodes(ByRef MyControl As TreeView)
+    Public Sub ExpandAllNodes(ByRef MyControl As TreeView)
 
 
         Try
@@ -151,7 +151,7 @@ Module modControls
                 oNode.ExpandAll()
             Next
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "ExpandColapsAllNodes", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ExpandAllNodes", ex.Message, Erl())
         End Try
     End Sub
 

@@ -661,11 +661,11 @@ Public Module modDataInAndOut
 
     End Function
     ''' <summary>
-    ''' Loads a chart by its own ID, or by tblCompanies_ID when LoadBySubID is set. The result is
+    ''' Loads a chart by its own ID, or by tblCompanies_ID when LoadByCompanyID is set. The result is
     ''' True even when no row matches, with the structure left as passed. If a store has several
     ''' rows, the last one read wins.
     ''' </summary>
-    Public Function GetMyChartOfAccounts(ByRef MyStructure As ChartOfAccount_struc, Optional LoadBySubID As Boolean = False) As Boolean
+    Public Function GetMyChartOfAccounts(ByRef MyStructure As ChartOfAccount_struc, Optional LoadByCompanyID As Boolean = False) As Boolean
         GetMyChartOfAccounts = False
 
         Dim cmdDB As New OleDb.OleDbCommand
@@ -676,7 +676,7 @@ Public Module modDataInAndOut
             Dim sSQL As String = ""
             sSQL = sSQL & " SELECT * "
             sSQL = sSQL & " FROM tblChartOfAccount  "
-            If LoadBySubID Then
+            If LoadByCompanyID Then
                 sSQL &= " WHERE (((tblCompanies_ID)=" & MyStructure.tblCompanies_ID & ")) "
             Else
                 sSQL = sSQL & " WHERE (((ID)=" & MyStructure.ID & ")) "
@@ -1026,8 +1026,6 @@ Public Module modDataInAndOut
 
 
         Try
-
-            Dim dSum As Double = 0
 
             If IsNumeric(FilterValue) Then
             Else
@@ -2251,7 +2249,6 @@ Public Module modDataInAndOut
             cmdDB.Parameters.AddWithValue("@DoorDash", MakeZeroIfNull(dr("DoorDash"), ""))
             cmdDB.Parameters.AddWithValue("@DoorDashCredit", MakeZeroIfNull(dr("DoorDashCredit"), ""))
             cmdDB.Parameters.AddWithValue("@InteracMobile", MakeZeroIfNull(dr("InteracMobile"), ""))
-            Dim sDebug As String = ReturnFullSQLFromCommand(cmdDB)
             cmdDB.ExecuteNonQuery()
 
             ID = GetIdFromCommand(cmdDB)
@@ -2360,7 +2357,6 @@ Public Module modDataInAndOut
             cmdDB.Parameters.AddWithValue("@InvoiceDateText", dr("InvoiceDateText"))
             cmdDB.Parameters.AddWithValue("@Status", dr("Status"))
             cmdDB.Parameters.AddWithValue("@InvoiceTotal", MakeZeroIfNull(dr("InvoiceTotal"), ""))
-            Dim sDebug As String = ReturnFullSQLFromCommand(cmdDB)
             cmdDB.ExecuteNonQuery()
 
             ID = GetIdFromCommand(cmdDB)
@@ -2414,7 +2410,6 @@ Public Module modDataInAndOut
             ' Re-importing an invoice clears its exported flag, so it counts as not exported
             ' again. Export_Date is left as it was.
             cmdDB.Parameters.AddWithValue("@Exported", 0)
-            Dim sDebug As String = ReturnFullSQLFromCommand(cmdDB)
             cmdDB.ExecuteNonQuery()
             UpdateMySyvanixInvoice = True
 
@@ -2460,14 +2455,12 @@ Public Module modDataInAndOut
             cmdDB.Parameters.AddWithValue("@SortOrder", SyvanixSortOrder(sCategory))
             cmdDB.ExecuteNonQuery()
 
-            Dim lDetailID As Long = 0
             ' An update counts as success once the statement runs. An insert counts only when a
             ' new ID comes back.
             If ExistingID > 0 Then
                 SaveMySyvanixInvoiceDetails = True
             Else
-                lDetailID = GetIdFromCommand(cmdDB)
-                SaveMySyvanixInvoiceDetails = lDetailID > 0
+                SaveMySyvanixInvoiceDetails = GetIdFromCommand(cmdDB) > 0
             End If
 
             WriteToLog(msModuleName & "\SaveMySyvanixInvoiceDetails Finished", False)

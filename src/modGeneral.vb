@@ -106,9 +106,9 @@ Public Module modGeneral
     ''' Waits the given number of seconds while the message loop keeps running, so pages load and
     ''' timers tick in the meantime.
     ''' </summary>
-    Public Sub Wait(ByVal iSeconds As Double)
+    Public Sub Wait(ByVal dSeconds As Double)
         Try
-            Dim dUntil As Date = Now.AddSeconds(iSeconds)
+            Dim dUntil As Date = Now.AddSeconds(dSeconds)
             Do While Now < dUntil
                 Application.DoEvents()
                 Threading.Thread.Sleep(20)
@@ -144,7 +144,7 @@ Public Module modGeneral
     ''' <summary>
     ''' Shows the folder dialog starting at sPath; sPath gets the chosen folder on OK.
     ''' </summary>
-    Public Function BrowseMyFolder2(ByRef MyDialog As FolderBrowserDialog, ByRef sPath As String) As Boolean
+    Public Function BrowseMyFolder(ByRef MyDialog As FolderBrowserDialog, ByRef sPath As String) As Boolean
         Dim zzRet As Boolean = False
         Try
             If Directory.Exists(sPath) Then MyDialog.SelectedPath = sPath
@@ -153,7 +153,7 @@ Public Module modGeneral
                 zzRet = True
             End If
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "BrowseMyFolder2", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "BrowseMyFolder", ex.Message, Erl)
         End Try
         Return zzRet
     End Function

@@ -26,8 +26,7 @@ Module modSecurity
 
         Try
             oCrypt = New Crypt_class(sEncryptionKey)
-            Dim sEncrypthmesg As String = oCrypt.EncryptData(sStringToEncrypt)
-            EncryptString = sEncrypthmesg
+            EncryptString = oCrypt.EncryptData(sStringToEncrypt)
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "EncryptString", ex.Message, Erl())
         End Try
@@ -43,15 +42,13 @@ Module modSecurity
         Dim oCrypt As Crypt_class
 
         Try
-            Dim s As String
-            s = sStringToDecrypt
-            Select Case s
+            Select Case sStringToDecrypt
                 Case ""
-                    DecryptString = s
+                    DecryptString = sStringToDecrypt
 
                 Case Else
                     oCrypt = New Crypt_class(sEncryptionKey)
-                    DecryptString = oCrypt.DecryptData(s)
+                    DecryptString = oCrypt.DecryptData(sStringToDecrypt)
             End Select
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "DecryptString", ex.Message, Erl())

@@ -138,9 +138,7 @@ Module modTranslation
 
         Try
             If oObject Is Nothing Then Exit Function
-            Dim NewObject As Object
-            NewObject = oObject.Parent.Name
-            ReturnParentName = CStr(NewObject)
+            ReturnParentName = CStr(oObject.Parent.Name)
 
 
         Catch ex As Exception
@@ -198,16 +196,15 @@ Module modTranslation
 
             MyCommand.ExecuteNonQuery()
 
-            Dim lID As Long = GetIdFromCommand(MyCommand)
-            WriteControlToDatabase = (lID > 0)
+            WriteControlToDatabase = (GetIdFromCommand(MyCommand) > 0)
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "WriteControlToDatabase", ex.Message, Erl())
         End Try
 
     End Function
 
-    Public Function TranslateMyControls(sFormName As String, MyControlList As List(Of ControlToTranslate_struc)) As Boolean
-        TranslateMyControls = False
+    Public Function ControlsToTranslationTable(sFormName As String, MyControlList As List(Of ControlToTranslate_struc)) As Boolean
+        ControlsToTranslationTable = False
 
         Try
 
@@ -217,22 +214,22 @@ Module modTranslation
                 ' write to the database
                 SaveMyControlToTable(myControl, sFormName)
             Next
-            TranslateMyControls = True
+            ControlsToTranslationTable = True
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "FormControlsToTranslationTable", ex.Message, Erl())
         End Try
 
     End Function
 
-    Public Function TranslateMyForm(ByRef MyForm As System.Windows.Forms.Form) As Boolean
-        TranslateMyForm = False
+    Public Function FormControlsToTranslationTable(ByRef MyForm As System.Windows.Forms.Form) As Boolean
+        FormControlsToTranslationTable = False
 
         Try
             ' Controls are visited depth first, each parent before its children.
             For Each ctl As Control In MyForm.Controls
                 EnumControls(ctl, MyForm.Name)
             Next
-            TranslateMyForm = True
+            FormControlsToTranslationTable = True
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "FormControlsToTranslationTable", ex.Message, Erl())
         End Try
@@ -241,20 +238,20 @@ Module modTranslation
 
     Private Sub EnumControls(ctl As Object, sFormName As String)
 
-        ' The control is described as TranslateMyControls' list entries are.
+        ' The control is described as ControlsToTranslationTable' list entries are.
         SaveMyControlToTable(New ControlToTranslate_struc With {.FormName = sFormName, .ParentName = CStr(ReturnParentName(ctl, sFormName)),
                              .ControlName = CStr(ctl.Name), .English = CStr(ctl.Text), .oObject = ctl}, sFormName)
 
         ' ctl is late bound, so HasChildren and Controls are resolved at run time.
         If ctl.HasChildren Then
             For Each childctl As Control In ctl.Controls
-                EnumControls(CType(childctl, Control), sFormName)
+                EnumControls(childctl, sFormName)
             Next childctl
         End If
 
     End Sub
 
-    Private Function SaveMyControlToTable(ByRef oControl As ControlToTranslate_struc, sFormName As String) As Boolean
+    Private Function SaveMyControlToTable(ByRef oControlToTranslate As ControlToTranslate_struc, sFormName As String) As Boolean
         SaveMyControlToTable = False
         Dim MyCommand As New OleDbCommand
 
@@ -272,25 +269,25 @@ Module modTranslation
 
             ' This is an exact type match, so a subclass of ListView takes the plain control
             ' branch. Columns are not written from here.
-            If oControl.oObject.GetType = GetType(ListView) Then
-                Dim MyListView As ListView = CType(oControl.oObject, ListView)
+            If oControlToTranslate.oObject.GetType = GetType(ListView) Then
+                Dim MyListView As ListView = CType(oControlToTranslate.oObject, ListView)
 
                 For x As Integer = 0 To MyListView.Columns.Count - 1
                     ' do nothing for now
                 Next
 
             Else
-                If oControl.oObject.GetType = GetType(MenuStrip) Or
-                oControl.oObject.GetType = GetType(ToolStrip) Then
-                    With oControl.oObject
+                If oControlToTranslate.oObject.GetType = GetType(MenuStrip) Or
+                oControlToTranslate.oObject.GetType = GetType(ToolStrip) Then
+                    With oControlToTranslate.oObject
                         For Each MyItem In .Items
-                            DoAllSubMenu(MyCommand, sSql, sFormName, oControl.ParentName, MyItem)
+                            DoAllSubMenu(MyCommand, sSql, sFormName, oControlToTranslate.ParentName, MyItem)
                         Next
                     End With
 
                 Else
-                    SaveMyControlToTable = WriteControlToDatabase(MyCommand, sSql, sFormName, oControl.ParentName,
-                                                            oControl.ControlName, oControl.English)
+                    SaveMyControlToTable = WriteControlToDatabase(MyCommand, sSql, sFormName, oControlToTranslate.ParentName,
+                                                            oControlToTranslate.ControlName, oControlToTranslate.English)
                 End If
             End If
 
@@ -411,7 +408,7 @@ Module modTranslation
     End Function
 
     ''' <summary>
-    ''' Describes one control for TranslateMyControls. The ListView and strip checks use oObject,
+    ''' Describes one control for ControlsToTranslationTable. The ListView and strip checks use oObject,
     ''' while the plain write uses the name and text fields.
     ''' </summary>
     Public Structure ControlToTranslate_struc

@@ -55,10 +55,9 @@ Module modValidation
     Function RoundMyNumber(ByVal oValue As Object, ByVal NumberOfDecimals As Integer) As Double
         RoundMyNumber = 0
         Try
-            Dim dTemp As Double = MakeZeroIfNull(oValue)
             ' Halves round away from zero, so 2.5 to 0 decimals gives 3 and -2.5 gives -3. The
             ' result goes through a string and back through MakeZeroIfNull.
-            Dim sTemp As String = Math.Round(dTemp, NumberOfDecimals, MidpointRounding.AwayFromZero)
+            Dim sTemp As String = Math.Round(MakeZeroIfNull(oValue), NumberOfDecimals, MidpointRounding.AwayFromZero)
             Return (MakeZeroIfNull(sTemp))
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "RoundMyNumber", ex.Message, Erl)
@@ -77,15 +76,13 @@ Module modValidation
             ' and Trim removes it.
             Dim pos1 As Integer = InStr(sText, " ")
             Dim pos2 As Integer = InStrRev(sText, " ")
-            Dim sDay1 As String = sText.Substring(0, pos1).ToString.Trim
-            Dim sDay2 As String = sText.Substring(pos1, pos2 - pos1).ToString.Trim
-            ' Despite its name, sMonth holds the text after the last space, which is read as the
-            ' year.
-            Dim sMonth As String = sText.Substring(pos2).ToString.Trim
+            Dim sDay1 As String = sText.Substring(0, pos1).Trim
+            Dim sDay2 As String = sText.Substring(pos1, pos2 - pos1).Trim
+            Dim sYear As String = sText.Substring(pos2).Trim
             Dim iDay As Integer = 0
             ' The month is taken from the whole text, not only from the middle token.
             Dim iMonth As Integer = MonthNumberFromText(sText)
-            Dim iYear As Integer = MakeZeroIfNull(sMonth)
+            Dim iYear As Integer = MakeZeroIfNull(sYear)
             If MakeZeroIfNull(sDay1) > 0 Then
                 iDay = MakeZeroIfNull(sDay1)
             Else

@@ -139,8 +139,7 @@ Module modWeb
     Public Function ClickMyLink(ByRef MyWebBrowser As WebBrowser, ByVal TextOnLink As String) As Boolean
         ClickMyLink = False
         Try
-            Dim collection As HtmlElementCollection = MyWebBrowser.Document.All
-            For Each element As HtmlElement In collection
+            For Each element As HtmlElement In MyWebBrowser.Document.All
                 Debug.Print("ID: " + element.Id + ", Text: " + element.InnerHtml)
                 ' The contains test is case-sensitive. Every match is clicked, not only the first,
                 ' and an ancestor whose text contains the link text also counts. An element with no
@@ -149,7 +148,7 @@ Module modWeb
                     element.InvokeMember("click")
                     ClickMyLink = True
                 Else
-                    If FinMySubItem(element, TextOnLink) Then
+                    If ClickMySubItems(element, TextOnLink) Then
 
                     End If
                 End If
@@ -161,25 +160,25 @@ Module modWeb
         End Try
     End Function
 
-    Public Function FinMySubItem(ByVal ElementsOnPage As HtmlElement, ByVal TextOnLink As String) As Boolean
-        FinMySubItem = False
+    Public Function ClickMySubItems(ByVal ParentElement As HtmlElement, ByVal TextOnLink As String) As Boolean
+        ClickMySubItems = False
         Try
             ' Walks the children depth-first and clicks each descendant whose outer text contains
             ' the link text.
-            For Each iElement As HtmlElement In ElementsOnPage.Children
-                Debug.Print("ID: " + iElement.Id + ", Text: " + iElement.InnerHtml)
-                If If(iElement.OuterText, "").Contains(TextOnLink) Then
-                    iElement.InvokeMember("click")
-                    FinMySubItem = True
+            For Each ChildElement As HtmlElement In ParentElement.Children
+                Debug.Print("ID: " + ChildElement.Id + ", Text: " + ChildElement.InnerHtml)
+                If If(ChildElement.OuterText, "").Contains(TextOnLink) Then
+                    ChildElement.InvokeMember("click")
+                    ClickMySubItems = True
                 Else
-                    If FinMySubItem(iElement, TextOnLink) Then
+                    If ClickMySubItems(ChildElement, TextOnLink) Then
                     End If
                 End If
             Next
 
         Catch ex As Exception
             Debug.Print(ex.Message)
-            FinMySubItem = False
+            ClickMySubItems = False
         End Try
     End Function
 
