@@ -53,7 +53,6 @@ Public Module modDatabases
             ' ConnectToDatabase refuses a path that does not exist, and every CreateAccessTable
             ' below depends on that connection.
             CreateDatabase()
-            MyTableName = ""
 
             MyTableName = "tblFieldSelector"
             ' CreateAccessTable is the only step here that opens the connection. AddColumnToTable
@@ -586,7 +585,6 @@ Public Module modDatabases
 
             cmd = New OleDbCommand(MyCommand, db)
             dr = cmd.ExecuteReader()
-            Dim i As Integer = 0
 
             If dr.HasRows Then
                 While dr.Read
@@ -942,8 +940,7 @@ Public Module modDatabases
     Public Function GetIdFromCommand(ByRef MyCommand) As Long
         Dim sReturn As String = 0
         Try
-            Dim MySQL As String = "Select @@Identity"
-            MyCommand.CommandText = MySQL
+            MyCommand.CommandText = "Select @@Identity"
             sReturn = MakeZeroIfNull(MyCommand.ExecuteScalar, "")
         Catch ex As Exception
             Debug.Print(ex.Message)

@@ -6,7 +6,7 @@ Public Module modProgram
     ''' These paths are resolved against the executable's folder, not the current directory.
     ''' </summary>
     Public gsAcombaAccountsXmlPath As String = My.Application.Info.DirectoryPath & "\Data\AcombaAccounts.xml"
-    Public gsAcombaGLFileNameXLMPath As String = My.Application.Info.DirectoryPath & "\Data\AcombaGLFileNames.xml"
+    Public gsAcombaGLFileNameXmlPath As String = My.Application.Info.DirectoryPath & "\Data\AcombaGLFileNames.xml"
     Public goMyConfiguration As Configuration_struc
     Public gsClearViewSUserName As String
     Public gsClearViewSPassword As String
@@ -90,7 +90,7 @@ Public Module modProgram
 
         Return zzRet
     End Function
-    Public Structure Acomba_srtuc
+    Public Structure Acomba_struc
         Public sF1000_Dta_Path As String
         Public ListOfCompany As DataTable
     End Structure
@@ -157,7 +157,7 @@ Public Module modProgram
     End Function
     ''' <summary>
     ''' Rebuilds one tab per company. Tab text comes from Clearview_Name and the grid is named after
-    ''' Company_Name. DataGriViewFromAccountNumber depends on both of these and on the grid being
+    ''' Company_Name. DataGridViewFromAccountNumber depends on both of these and on the grid being
     ''' the tab's first control.
     ''' </summary>
     Public Function AddMyRestaurantTabs(ByRef MyTabControl As TabControl) As Boolean
@@ -251,7 +251,7 @@ Public Module modProgram
     ''' The tab is found by comparing its text with the company's Clearview_Name. No Exit For is
     ''' used, so if several tabs match, the last one wins. Nothing is returned when none match.
     ''' </summary>
-    Public Function DataGriViewFromAccountNumber(ByRef MyTabControl As TabControl, ByVal AccountNumber As String) As DataGridView
+    Public Function DataGridViewFromAccountNumber(ByRef MyTabControl As TabControl, ByVal AccountNumber As String) As DataGridView
         Dim zzRet As DataGridView = Nothing
         Try
             Dim MyIdentifier As String = CStr(AcombaCompanyInfo(ColName_AcombaCompany.AccountNumber, AccountNumber, ColName_AcombaCompany.Identifier))
@@ -261,7 +261,7 @@ Public Module modProgram
                 End If
             Next
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "DataGriViewFromAccountNumber", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "DataGridViewFromAccountNumber", ex.Message, Erl)
         End Try
         Return zzRet
     End Function
@@ -285,15 +285,13 @@ Public Module modProgram
             If gbClearViewMultiUser Then
                 gsClearViewSupName = GetSetting(My.Application.Info.AssemblyName, "ClearView", "gsClearViewSupName", "")
                 gsClearViewSUserName = GetSetting(My.Application.Info.AssemblyName, "ClearView", "gsClearViewSUserName", "")
-                Dim sTemp As String = GetSetting(My.Application.Info.AssemblyName, "ClearView", "gsClearViewSPassword", "")
                 ' The password is stored only through EncryptString, so DecryptString here must
                 ' stay its exact inverse.
-                gsClearViewSPassword = DecryptString(sTemp)
+                gsClearViewSPassword = DecryptString(GetSetting(My.Application.Info.AssemblyName, "ClearView", "gsClearViewSPassword", ""))
             Else
                 gsClearViewSupName = ReadIni("ClearView", "gsClearViewSupName", "")
                 gsClearViewSUserName = ReadIni("ClearView", "gsClearViewSUserName", "")
-                Dim sTemp As String = ReadIni("ClearView", "gsClearViewSPassword", "")
-                gsClearViewSPassword = DecryptString(sTemp)
+                gsClearViewSPassword = DecryptString(ReadIni("ClearView", "gsClearViewSPassword", ""))
             End If
             gsSiteName = ReadIni("Settings", "gsSiteName", "")
             gsLastVersion = ReadIni("Settings", "gsLastVersion", "")
@@ -378,7 +376,6 @@ Public Module modProgram
     ''' </summary>
     Public Function GenerateAcombaFile(ByRef SourceTable As DataTable, ByVal sTargetFile As String, ByVal sSubject As String, ByVal dDate As System.DateTime) As Boolean
         Dim zzRet As Boolean = False
-        Dim nCount As Integer = 0
         Try
             If SourceTable.Rows.Count > 0 Then
                 Dim sReturn As String = sSubject & vbCrLf
@@ -386,8 +383,6 @@ Public Module modProgram
                 sReturn = sReturn & "E" & Format(dDate, "yyMMdd") & sSubject & vbCrLf
 
                 For nRowCount = 0 To SourceTable.Rows.Count - 1
-                    nCount += 1
-
                     If SourceTable.Rows(nRowCount)(0) Is Nothing = False Then
                         Dim sAccount As String = SourceTable.Rows(nRowCount)(0).ToString
                         Dim sName As String = ""
@@ -427,12 +422,12 @@ Public Module modProgram
                             sReturn = sReturn & "X" & (Space(7) + sAccount).Substring(Len(Space(7) + sAccount) - 7)
                             ' The name is padded or cut to exactly 30 characters, so the columns
                             ' after it stay at fixed positions.
-                            sReturn = sReturn & (sName.ToString & Space(30)).Substring(0, 30)
+                            sReturn = sReturn & (sName & Space(30)).Substring(0, 30)
                             ' Amounts are right-aligned in 9 characters. 125.5 becomes "
                             ' 125.50". The largest amount that fits whole is 999999.99; 1000000.00
                             ' is 10 characters and would lose its first digit.
-                            sReturn = sReturn & (Space(9) + sDebit.ToString).Substring(Len(Space(9) + sDebit.ToString) - 9)
-                            sReturn = sReturn & (Space(9) + sCredit.ToString).Substring(Len(Space(9) + sCredit.ToString) - 9) & vbCrLf
+                            sReturn = sReturn & (Space(9) + sDebit).Substring(Len(Space(9) + sDebit) - 9)
+                            sReturn = sReturn & (Space(9) + sCredit).Substring(Len(Space(9) + sCredit) - 9) & vbCrLf
                         End If
                     End If
                 Next

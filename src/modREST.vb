@@ -534,7 +534,6 @@ Module modREST
     Function RESTGetToDataTable(sURL As String) As DataTable
         Dim Results As DataTable = New DataTable()
         Try
-            Dim myUri As String = sURL
             Using oRESTClient As WebClient = New WebClient()
                 If gbWebServiceSecure <> 0 Then
                     System.Net.ServicePointManager.SecurityProtocol = goSecurityProtocolType
@@ -544,7 +543,7 @@ Module modREST
                     End If
                 End If
 
-                Dim htmlCode As String = oRESTClient.DownloadString(myUri)
+                Dim htmlCode As String = oRESTClient.DownloadString(sURL)
 
                 Results = ConvertJSONToDataTable(htmlCode)
 
