@@ -11,7 +11,6 @@ Public Class frmAccountingSummary
     Dim moMyCompany As New modDataInAndOut.Company_Struc
 
     Public Sub TranslateThisForm()
-        Dim moControls As New List(Of modTranslation.ControlToTranslate_struc)
         Try
             TranslateMyControl(Me, Me)
             TranslateMyControl(Label_Company, Me)
@@ -234,23 +233,17 @@ Public Class frmAccountingSummary
             CompanyChanged(False)
             ListView1.Items.Clear()
             Dim sSQL As String = ""
-
-            Dim sSQLSelect As String
-            sSQLSelect = ""
-            sSQLSelect = sSQLSelect & " SELECT *  "
+            sSQL = sSQL & " SELECT *  "
             ' Both branches must yield a Sales_Deposits column, because SetList has a column
             ' tagged Sales_Deposits and the row loop reads every tag from the reader. The subquery
             ' sums the cash deposits linked to each summary row.
             If moMyCompany.RelatingChartOfAccounts.MultipleDailyCashDeposits = True Then
-                sSQLSelect = sSQLSelect & " ,(SELECT Sum([Total]) as Sales_DepositsName FROM tblAccountingSummaryCashDeposits WHERE ((tblAccountingSummaryCashDeposits.tblAccountingSummary_ID) =  tblAccountingSummary.ID)) AS Sales_Deposits "
+                sSQL = sSQL & " ,(SELECT Sum([Total]) as Sales_DepositsName FROM tblAccountingSummaryCashDeposits WHERE ((tblAccountingSummaryCashDeposits.tblAccountingSummary_ID) =  tblAccountingSummary.ID)) AS Sales_Deposits "
             Else
-                sSQLSelect = sSQLSelect & " , 0 as Sales_Deposits"
+                sSQL = sSQL & " , 0 as Sales_Deposits"
             End If
 
-            sSQLSelect = sSQLSelect & " FROM tblAccountingSummary "
-
-
-            sSQL = sSQLSelect
+            sSQL = sSQL & " FROM tblAccountingSummary "
 
             sSQL = sSQL & " WHERE (tblCompanies_ID = ?) "
 
@@ -327,16 +320,16 @@ Public Class frmAccountingSummary
             ' The second = is a comparison. Only index 0, Overwrite Yes, sets the global True; no
             ' selection (-1) gives False.
             gbOverwriteExistingRows = cboOverwrite.SelectedIndex = 0
-            Dim myCompany As New DataTable("Companies")
+            Dim dtCompanies As New DataTable("Companies")
 
             WriteToLog("Fetching Company ID", True)
             Dim lCompanyID As Long = MakeZeroIfNull(cboCompany.SelectedItem.value, "")
             WriteToLog("Got Company ID: " & lCompanyID, True)
-            If CompaniesToDataTable(myCompany, 0) = True Then
-                Dim moChartoOfAccounts As ChartOfAccount_struc = moMyCompany.RelatingChartOfAccounts
+            If CompaniesToDataTable(dtCompanies, 0) = True Then
+                Dim oChartOfAccounts As ChartOfAccount_struc = moMyCompany.RelatingChartOfAccounts
                 ' add company table
                 Dim ds As New DataSet
-                ds.Tables.Add(myCompany)
+                ds.Tables.Add(dtCompanies)
 
                 Me.Cursor = Cursors.WaitCursor
                 WriteToLog("Opening Navigator", True)
@@ -345,7 +338,7 @@ Public Class frmAccountingSummary
                 If frmDateRange.LoadTheForm(dFrom, dTo, Me) = True Then
                     lblFrom.Text = Format(dFrom, "yyyy-MM-dd")
                     txtTo.Text = Format(dTo, "yyyy-MM-dd")
-                    If frmClearViewNavigator.LoadTheForm(WhatToFetch_e.AccountingSummary, Me, ds, lCompanyID, dFrom, dTo, moChartoOfAccounts.MultipleDailyCashDeposits, False, moChartoOfAccounts.Donation_Check) = True Then
+                    If frmClearViewNavigator.LoadTheForm(WhatToFetch_e.AccountingSummary, Me, ds, lCompanyID, dFrom, dTo, oChartOfAccounts.MultipleDailyCashDeposits, False, oChartOfAccounts.Donation_Check) = True Then
                         ' After a successful fetch the navigator is disposed and the list is
                         ' reloaded to show the new days.
                         frmClearViewNavigator.Dispose()
@@ -400,8 +393,8 @@ Public Class frmAccountingSummary
     End Sub
     Private Sub PickDateRange(bFromStart As Boolean)
         Try
-            Dim bOkPressed As Boolean = True
-            If frmPickDate.LoadTheForm(dFrom, dTo, bFromStart, bOkPressed, Me) = True Then
+            Dim bMultipleSelected As Boolean = True
+            If frmPickDate.LoadTheForm(dFrom, dTo, bFromStart, bMultipleSelected, Me) = True Then
                 lblFrom.Text = Format(dFrom, "yyyy-MM-dd")
                 ' Keeps the range non-empty: if From moves past To, To becomes From, giving a
                 ' one-day range.
@@ -433,7 +426,6 @@ Public Class frmAccountingSummary
             ' apply to this one.
             gbIgnoreUnbalance = False
 
-            Dim myStructure As New AccountingSummary_struc
             Dim I As Integer = 0
             Dim sMultipleDays As String = ""
             Dim sExportFile As String = ""
@@ -463,12 +455,11 @@ Public Class frmAccountingSummary
                         End If
                         If ExportNow = True Then
                             Dim ThisIsTheLastRecord As Boolean = ListView1.SelectedItems.Count = I
-                            Dim sExportFolder As String = Format(myReadStructure.RelatingCompany.Unique_Number, "00")
-                            Dim sExportDay As String = Format(myReadStructure.Entry_Date, "dd")
+                            Dim sCompanyNumber As String = Format(myReadStructure.RelatingCompany.Unique_Number, "00")
                             ' Example: Unique_Number 7 on the third selected item gives
                             ' GlImport.0703. Format pads to two digits but does not truncate
                             ' longer numbers.
-                            Dim sExportFileName As String = "GlImport." & sExportFolder & Format(I, "00")
+                            Dim sExportFileName As String = "GlImport." & sCompanyNumber & Format(I, "00")
                             If DoTheWork(myReadStructure, WithPreview, MakeZeroIfNull(oListItem.Text, ""), AllInOneFile, sMultipleDays, ThisIsTheLastRecord) = True Then
                                 ' The day's text is in the buffer. The file, named after the last
                                 ' day exported, is written once every selected item is done.
@@ -485,7 +476,7 @@ Public Class frmAccountingSummary
                 Next
                 If aExportedIDs.Count > 0 AndAlso TextToFile(sMultipleDays, sExportFile, True) Then
                     ' Notepad opens the written file. Shell does not wait for it to close.
-                    If WithPreview = True Then Shell("notepad " & sExportFile, 1)
+                    If WithPreview = True Then Shell("notepad " & sExportFile, AppWinStyle.NormalFocus)
                     ' A day is flagged as exported once the file holds its text.
                     For Each lExportedID As Long In aExportedIDs
                         UpdateExportedFlag(lExportedID, True, "tblAccountingSummary")
@@ -587,37 +578,37 @@ Public Class frmAccountingSummary
     ''' <summary>
     ''' Sets to zero the same fields that SumMyStructure adds.
     ''' </summary>
-    Private Function ZeroMyStructure(ByRef AddToThisStructure As AccountingSummary_struc) As Boolean
+    Private Function ZeroMyStructure(ByRef MyStructure As AccountingSummary_struc) As Boolean
         ZeroMyStructure = False
         Try
-            AddToThisStructure.CountedCash = 0
-            AddToThisStructure.Deposit = 0
-            AddToThisStructure.Flash = 0
-            AddToThisStructure.ForeignCash = 0
-            AddToThisStructure.GiftCertificate = 0
-            AddToThisStructure.GST = 0
-            AddToThisStructure.HST = 0
-            AddToThisStructure.JCB = 0
-            AddToThisStructure.McDelivery = 0
-            AddToThisStructure.OperatingSupplies = 0
-            AddToThisStructure.OtherPayments = 0
-            AddToThisStructure.OverShort = 0
-            AddToThisStructure.Sales_Amex = 0
-            AddToThisStructure.Sales_Amex_Mobile = 0
-            AddToThisStructure.Sales_Gift_Card = 0
-            AddToThisStructure.Sales_Gift_Card_Other = 0
-            AddToThisStructure.Sales_Interac = 0
-            AddToThisStructure.Sales_MasterCard = 0
-            AddToThisStructure.Sales_MasterCard_Mobile = 0
-            AddToThisStructure.Sales_Net = 0
-            AddToThisStructure.Sales_Non_Product = 0
-            AddToThisStructure.Sales_Product = 0
-            AddToThisStructure.Sales_Total = 0
-            AddToThisStructure.Sales_Visa = 0
-            AddToThisStructure.Sales_Visa_Mobile = 0
-            AddToThisStructure.TotalCreditSales = 0
-            AddToThisStructure.OtherCreditSales = 0
-            AddToThisStructure.TVQ = 0
+            MyStructure.CountedCash = 0
+            MyStructure.Deposit = 0
+            MyStructure.Flash = 0
+            MyStructure.ForeignCash = 0
+            MyStructure.GiftCertificate = 0
+            MyStructure.GST = 0
+            MyStructure.HST = 0
+            MyStructure.JCB = 0
+            MyStructure.McDelivery = 0
+            MyStructure.OperatingSupplies = 0
+            MyStructure.OtherPayments = 0
+            MyStructure.OverShort = 0
+            MyStructure.Sales_Amex = 0
+            MyStructure.Sales_Amex_Mobile = 0
+            MyStructure.Sales_Gift_Card = 0
+            MyStructure.Sales_Gift_Card_Other = 0
+            MyStructure.Sales_Interac = 0
+            MyStructure.Sales_MasterCard = 0
+            MyStructure.Sales_MasterCard_Mobile = 0
+            MyStructure.Sales_Net = 0
+            MyStructure.Sales_Non_Product = 0
+            MyStructure.Sales_Product = 0
+            MyStructure.Sales_Total = 0
+            MyStructure.Sales_Visa = 0
+            MyStructure.Sales_Visa_Mobile = 0
+            MyStructure.TotalCreditSales = 0
+            MyStructure.OtherCreditSales = 0
+            MyStructure.TVQ = 0
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "SumMyStructure", ex.Message, Erl)
         Finally
@@ -636,11 +627,11 @@ Public Class frmAccountingSummary
     ''' Sets the flag on each selected row. A failed update is passed over, and the reload shows
     ''' what was stored.
     ''' </summary>
-    Private Sub MarkAsExportedOrNot(MarkAsReported As Boolean)
+    Private Sub MarkAsExportedOrNot(MarkAsExported As Boolean)
         Try
             If ListView1.SelectedItems.Count > 0 Then
                 For Each oListItem As ListViewItem In ListView1.SelectedItems
-                    If UpdateExportedFlag(MakeZeroIfNull(oListItem.Text, ""), MarkAsReported, "tblAccountingSummary") = True Then
+                    If UpdateExportedFlag(MakeZeroIfNull(oListItem.Text, ""), MarkAsExported, "tblAccountingSummary") = True Then
 
                     End If
                 Next

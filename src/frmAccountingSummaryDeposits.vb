@@ -167,7 +167,7 @@ Public Class frmAccountingSummaryDeposits
 
             ' Both sides go through RoundMyNumber(…, 2) before comparing, so the match is judged
             ' at cent level, the same precision the labels show.
-            If FormatNumber(RoundMyNumber(dTotalShouldBe, 2) = RoundMyNumber(dTotal, 2), -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault) Then
+            If RoundMyNumber(dTotalShouldBe, 2) = RoundMyNumber(dTotal, 2) Then
                 ' Each branch sets visibility and colour on all the difference labels, so a reload
                 ' never keeps the previous result's state.
                 Me.lblDiff.Visible = False

@@ -140,11 +140,11 @@ Public Class frmAcombaCompanyEditor
     End Function
 
     Dim mbOK As Boolean = False
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
+    Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
         Me.Close()
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
+    Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         If ValidateControls() Then
             ' Must be set before Close, because LoadTheForm reads it once ShowDialog returns.
             mbOK = True

@@ -361,7 +361,7 @@ Public Class frmAdministration
                 db.Dispose()
                 db = Nothing
 
-                Dim oJTO As New JRO.JetEngine
+                Dim oJetEngine As New JRO.JetEngine
                 Dim sTempDBName As String = My.Application.Info.DirectoryPath & "\TempData.db"
 
                 If IO.File.Exists(sTempDBName) Then
@@ -371,7 +371,7 @@ Public Class frmAdministration
                 ' deleted first. That file is left in place after a successful compact.
                 IO.File.Move(gsDatabasePath, sTempDBName)
 
-                Call oJTO.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & sTempDBName, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDatabasePath & ";Jet OLEDB:Engine Type=5")
+                Call oJetEngine.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & sTempDBName, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDatabasePath & ";Jet OLEDB:Engine Type=5")
 
                 If ConnectToDatabase(db, "") Then
                     MsgBox(IIf(gsLangage = "English", "OK", "Terminé"))
@@ -412,7 +412,7 @@ Public Class frmAdministration
         gbrbDeductDonationsFromGiftCardOther = True
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles rbDonationsFromAutresRecusChargement.CheckedChanged
+    Private Sub rbDonationsFromAutresRecusChargement_CheckedChanged(sender As Object, e As EventArgs) Handles rbDonationsFromAutresRecusChargement.CheckedChanged
         gbrbDeductDonationsFromGiftCardOther = False
     End Sub
 

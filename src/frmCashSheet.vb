@@ -9,12 +9,12 @@ Public Class frmCashSheet
         SaveFormPosition(Me)
     End Sub
 
-    Private Sub frmCashSeet_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmCashSheet_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             LoadFormPosition(Me)
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "frmCashSeet_Load", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "frmCashSheet_Load", ex.Message, Erl())
         End Try
     End Sub
 

@@ -1,7 +1,6 @@
 Public Class frmClearViewNavigator
     Dim msModuleName As String = "frmClearViewNavigator"
 
-    Dim mbPageFinished As Boolean = False
     Dim mbOK As Boolean = False
     Dim mbOverwriteRecords As Boolean = False
     Private Sub frmClearViewNavigator_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -96,7 +95,6 @@ Public Class frmClearViewNavigator
                                 Dim bOneSaveWorked As Boolean = False
 
                                 WriteToLog(msModuleName & "\" & "Writing Rows to Database", True)
-                                Dim sgOverwriteConfirmation As OverwriteConfirmation_e = OverwriteConfirmation_e.NotAnswered
                                 For Each dr As DataRow In ReturnedDataSet.Tables(1).Rows
                                     Dim ID As Long = 0
                                     ' A row counts as saved only when the header, the tax lines
@@ -127,9 +125,9 @@ Public Class frmClearViewNavigator
                         If WaitForPageToComplete(WebBrowser1, "monthlyAcct", False, 10, "YGFRE#@WSFG*IKH&&") Then
                             Dim StoreTable As HtmlElement
                             StoreTable = WebBrowser1.Document.GetElementById("store")
-                            For Each stores As HtmlElement In StoreTable.Children
+                            For Each oStore As HtmlElement In StoreTable.Children
                                 Dim sStore As String
-                                sStore = stores.OuterText
+                                sStore = oStore.OuterText
                                 If sStore.Trim <> "" Then
                                     Dim iPosition As Integer = InStr(sStore, "-")
                                     Dim ct As Company_Struc
@@ -182,10 +180,6 @@ Public Class frmClearViewNavigator
                 WebBrowser1.Navigate("https://www.qssweb.com/clearview/inventory/invCreate.aspx?updMode=UPD&pInvKey=" & lRowID)
                 If WaitForPageToComplete(WebBrowser1, "invCreate.aspx", False, 10, "YGFRE#@WSFG*IKH&&") Then
 
-                    Dim t1 As Double = 0 'GST
-                    Dim t2 As Double = 0 'HST
-                    Dim t3 As Double = 0 'PST/QST
-
                     Dim sStatus As String = ReturnNothingIfNull(dr("Status"))
 
                     ' Status text is matched in either language, ignoring case. Open invoices
@@ -214,7 +208,7 @@ Public Class frmClearViewNavigator
                         End If
                     End If
 
-                    Dim lDefaultptblSyvanixInvoicesDetails_ID As Long = 0
+                    Dim lExistingDetailID As Long = 0
                     Dim sCon As String = ""
                     ' Detail category names follow gsLangage at save time: GST and PST in English,
                     ' TPS and TVQ otherwise, and HST in both. The lookup only finds an existing
@@ -229,8 +223,8 @@ Public Class frmClearViewNavigator
                         sCon = sCon & " WHERE (((tblSyvanixInvoicesDetails.tblSyvanixInvoices_ID)=" & ID & ") AND ((tblSyvanixInvoicesDetails.Category)='" & IIf(gsLangage = "English", "HST", "HST") & "')); "
                         ' The existing detail row ID for this invoice and category, if any, is
                         ' passed to the save together with the amount.
-                        lDefaultptblSyvanixInvoicesDetails_ID = GetIDFromSelectStatement(sCon)
-                        If SaveMySyvanixInvoiceDetails(ID, IIf(gsLangage = "English", "HST", "HST"), MakeZeroIfNull(dr("HST"), ""), lDefaultptblSyvanixInvoicesDetails_ID) Then
+                        lExistingDetailID = GetIDFromSelectStatement(sCon)
+                        If SaveMySyvanixInvoiceDetails(ID, IIf(gsLangage = "English", "HST", "HST"), MakeZeroIfNull(dr("HST"), ""), lExistingDetailID) Then
                             bRetVal = True
                         End If
                     Else
@@ -239,8 +233,8 @@ Public Class frmClearViewNavigator
                         sCon = sCon & " SELECT tblSyvanixInvoicesDetails.ID "
                         sCon = sCon & " FROM tblSyvanixInvoicesDetails "
                         sCon = sCon & " WHERE (((tblSyvanixInvoicesDetails.tblSyvanixInvoices_ID)=" & ID & ") AND ((tblSyvanixInvoicesDetails.Category)='" & IIf(gsLangage = "English", "GST", "TPS") & "')); "
-                        lDefaultptblSyvanixInvoicesDetails_ID = GetIDFromSelectStatement(sCon)
-                        If SaveMySyvanixInvoiceDetails(ID, IIf(gsLangage = "English", "GST", "TPS"), MakeZeroIfNull(dr("GST"), ""), lDefaultptblSyvanixInvoicesDetails_ID) Then
+                        lExistingDetailID = GetIDFromSelectStatement(sCon)
+                        If SaveMySyvanixInvoiceDetails(ID, IIf(gsLangage = "English", "GST", "TPS"), MakeZeroIfNull(dr("GST"), ""), lExistingDetailID) Then
                             bRetVal = True
                         End If
 
@@ -250,8 +244,8 @@ Public Class frmClearViewNavigator
                         sCon = sCon & " SELECT tblSyvanixInvoicesDetails.ID "
                         sCon = sCon & " FROM tblSyvanixInvoicesDetails "
                         sCon = sCon & " WHERE (((tblSyvanixInvoicesDetails.tblSyvanixInvoices_ID)=" & ID & ") AND ((tblSyvanixInvoicesDetails.Category)='" & IIf(gsLangage = "English", "PST", "TVQ") & "')); "
-                        lDefaultptblSyvanixInvoicesDetails_ID = GetIDFromSelectStatement(sCon)
-                        If SaveMySyvanixInvoiceDetails(ID, IIf(gsLangage = "English", "PST", "TVQ"), MakeZeroIfNull(dr("PST"), ""), lDefaultptblSyvanixInvoicesDetails_ID) Then
+                        lExistingDetailID = GetIDFromSelectStatement(sCon)
+                        If SaveMySyvanixInvoiceDetails(ID, IIf(gsLangage = "English", "PST", "TVQ"), MakeZeroIfNull(dr("PST"), ""), lExistingDetailID) Then
                             bRetVal = True
                         End If
 
@@ -295,15 +289,15 @@ Public Class frmClearViewNavigator
                                 Dim dValue As Double = MakeZeroIfNull(tRows.GetElementsByTagName("td")(1).OuterText.Replace("$", "").Replace(",", "").Replace(".", "").Replace(" ", ""), "")
                                 dValue = dValue / 100
 
-                                Dim lDefaultterm As Long = 0
+                                Dim lExistingDetailID As Long = 0
                                 Dim sCon As String = ""
                                 sCon = sCon & " SELECT tblSyvanixInvoicesDetails.ID "
                                 sCon = sCon & " FROM tblSyvanixInvoicesDetails "
                                 ' Category text comes from the page, so single quotes are doubled
                                 ' before it goes into the SQL literal.
                                 sCon = sCon & " WHERE (((tblSyvanixInvoicesDetails.tblSyvanixInvoices_ID)=" & ID & ") AND ((tblSyvanixInvoicesDetails.Category)='" & Replace(sCategory, "'", "''") & "')); "
-                                lDefaultterm = GetIDFromSelectStatement(sCon)
-                                If SaveMySyvanixInvoiceDetails(lSyvanixInvoice_ID, sCategory, dValue, lDefaultterm) Then
+                                lExistingDetailID = GetIDFromSelectStatement(sCon)
+                                If SaveMySyvanixInvoiceDetails(lSyvanixInvoice_ID, sCategory, dValue, lExistingDetailID) Then
                                     bRetVal = True
                                 End If
                             End If
@@ -380,20 +374,20 @@ Public Class frmClearViewNavigator
                 WriteToLog("Extracting row " & iRowCtr, False)
                 If IReachedTheEnd(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(0).OuterText) Then Exit For
 
-                Dim dr As AccountingSummaryDeposit_struc
+                Dim oDeposit As AccountingSummaryDeposit_struc
                 ' Reset on each pass, because a structure declared inside the loop without an
                 ' initializer otherwise keeps the previous row's fields.
-                dr = Nothing
+                oDeposit = Nothing
 
-                dr.tblAccountingSummary_ID = tblAccountingSummary_ID
-                dr.SequenceNumber = MakeZeroIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(1).OuterText)
-                dr.Cash = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(2).OuterText)
-                dr.ForeignCash = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(3).OuterText)
-                dr.Total = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(4).OuterText)
-                dr.BagLabelCode = MakeBlankIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(5).OuterText, "")
-                dr.PreparedBy = MakeBlankIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(6).OuterText, "")
+                oDeposit.tblAccountingSummary_ID = tblAccountingSummary_ID
+                oDeposit.SequenceNumber = MakeZeroIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(1).OuterText)
+                oDeposit.Cash = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(2).OuterText)
+                oDeposit.ForeignCash = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(3).OuterText)
+                oDeposit.Total = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(4).OuterText)
+                oDeposit.BagLabelCode = MakeBlankIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(5).OuterText, "")
+                oDeposit.PreparedBy = MakeBlankIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(6).OuterText, "")
 
-                If SaveMyAccountingSummaryDeposit(dr) Then
+                If SaveMyAccountingSummaryDeposit(oDeposit) Then
                     bRetVal = True
                 End If
             Next
@@ -443,18 +437,18 @@ Public Class frmClearViewNavigator
                     If sIndexText.ToUpper.Contains("TOTAL") Then TotalIndex = IndexCtr
                 Next
 
-                Dim dr As AccountingSummaryDonation_struc
+                Dim oDonation As AccountingSummaryDonation_struc
                 ' Reset on each pass, because a structure declared inside the loop without an
                 ' initializer otherwise keeps the previous row's fields.
-                dr = Nothing
+                oDonation = Nothing
 
-                dr.tblAccountingSummary_ID = tblAccountingSummary_ID
-                dr.Description = MakeBlankIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(DescriptionIndex).OuterText, "")
-                dr.Cashier = MakeBlankIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(CashierIndex).OuterText, "")
-                dr.CashNumber = MakeZeroIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(CashNumberIndex).OuterText, "")
-                dr.Total = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(TotalIndex).OuterText)
+                oDonation.tblAccountingSummary_ID = tblAccountingSummary_ID
+                oDonation.Description = MakeBlankIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(DescriptionIndex).OuterText, "")
+                oDonation.Cashier = MakeBlankIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(CashierIndex).OuterText, "")
+                oDonation.CashNumber = MakeZeroIfNull(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(CashNumberIndex).OuterText, "")
+                oDonation.Total = ConvertToDouble(WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(iRowCtr).GetElementsByTagName("td").Item(TotalIndex).OuterText)
 
-                If SaveMyAccountingSummaryDonation(dr) Then
+                If SaveMyAccountingSummaryDonation(oDonation) Then
                     bRetVal = True
                 End If
             Next
@@ -503,17 +497,17 @@ Public Class frmClearViewNavigator
 70:                             Dim sEndDate As String = Format(dEndDate, "yyyyMMdd")
                                 WebBrowser1.Navigate("https://www.qssweb.com/clearview/reports/monthlyAcct.aspx?timeframe=M")
 80:                             If WaitForPageToComplete(WebBrowser1, "monthlyAcct.aspx", False, 10, "YGFRE#@WSFG*IKH&&") Then
-                                    Dim iStoreIndex As Single
+                                    Dim iStoreNumber As Single
 
                                     ' The store's value attribute, found by its exact display text
                                     ' ignoring case, is the store number used in later URLs. The
                                     ' report is requested only when it is above zero.
-                                    iStoreIndex = MakeZeroIfNull(IndexValueFromOuterText("store", ClearviewName), "")
-100:                                If iStoreIndex > 0 Then
+                                    iStoreNumber = MakeZeroIfNull(IndexValueFromOuterText("store", ClearviewName), "")
+100:                                If iStoreNumber > 0 Then
                                         ' StoreNumber goes back to the caller for the deposit and
                                         ' donation pages.
-                                        StoreNumber = iStoreIndex
-110:                                    Dim oUri As New Uri("https://www.qssweb.com/clearview/reports/monthlyAcct.aspx?stdDateStart=" & sStartDate & "&stdDateEnd=" & sEndDate & "&storeArea=&store=" & iStoreIndex & "&timeframe=M&year=" & Format(dEndDate, "yyyy") & "&week_ending=&month=" & Format(dEndDate, "MM") & "&accPeriod=")
+                                        StoreNumber = iStoreNumber
+110:                                    Dim oUri As New Uri("https://www.qssweb.com/clearview/reports/monthlyAcct.aspx?stdDateStart=" & sStartDate & "&stdDateEnd=" & sEndDate & "&storeArea=&store=" & iStoreNumber & "&timeframe=M&year=" & Format(dEndDate, "yyyy") & "&week_ending=&month=" & Format(dEndDate, "MM") & "&accPeriod=")
                                         WebBrowser1.Navigate(oUri)
 140:                                    If WaitForPageToComplete(WebBrowser1, "monthlyAcct.aspx", False, 10, "YGFRE#@WSFG*IKH&&") Then
 150:                                        bRetVal = True
@@ -527,17 +521,17 @@ Public Class frmClearViewNavigator
 
                                 If WaitForPageToComplete(WebBrowser1, "invQuery.aspx", False, 10, "YGFRE#@WSFG*IKH&&") Then
 
-                                    Dim iStoreIndex As Single
-                                    Dim iSelectMtrBwrsIndex As Single
-                                    iStoreIndex = MakeZeroIfNull(IndexValueFromOuterText("ctl00_wa_dstStore", ClearviewName), "")
+                                    Dim iStoreNumber As Single
+                                    Dim iSupplierIndex As Single
+                                    iStoreNumber = MakeZeroIfNull(IndexValueFromOuterText("ctl00_wa_dstStore", ClearviewName), "")
                                     ' The supplier is chosen by its display text in the supplier
                                     ' list, the same way as the store.
-                                    iSelectMtrBwrsIndex = MakeZeroIfNull(IndexValueFromOuterText("ctl00_wa_dstSupName", "Martin-Syvanix"), "")
+                                    iSupplierIndex = MakeZeroIfNull(IndexValueFromOuterText("ctl00_wa_dstSupName", "Martin-Syvanix"), "")
 
-160:                                If iStoreIndex > 0 Then
+160:                                If iStoreNumber > 0 Then
                                         ' CInt before CStr keeps the store number whole in the
                                         ' query string.
-                                        Dim sStoreNumber As String = CStr(CInt(iStoreIndex))
+                                        Dim sStoreNumber As String = CStr(CInt(iStoreNumber))
                                         Dim sStartDate As String = Format(dStartDate, "yyyyMMdd")
                                         ' "ddd MMM dd yyyy" uses the current culture's day and
                                         ' month names.
@@ -546,9 +540,8 @@ Public Class frmClearViewNavigator
                                         Dim sEndDate As String = Format(dEndDate, "yyyyMMdd")
                                         Dim sEndDate2 As String = Format(dEndDate, "ddd MMM dd yyyy")
 
-                                        Dim oUri As New Uri("https://www.qssweb.com/clearview/inventory/invList.aspx?InvDate=" & sStartDate & "&recDate=&InvdateTo=" & sEndDate & "&recDateTo=&sortOpt=1&dstSupName=" & iSelectMtrBwrsIndex.ToString & "&dstStore=" & sStoreNumber & "&store=" & sStoreNumber & "&InvDate_text=" & sStartDate2 & "&InvdateTo_text=" & sEndDate2 & "&FilterString=Invoice%20From%20Date%3A" & sStartDate2 & "~Invoice%20To%20Date%3A" & sEndDate2 & "")
+                                        Dim oUri As New Uri("https://www.qssweb.com/clearview/inventory/invList.aspx?InvDate=" & sStartDate & "&recDate=&InvdateTo=" & sEndDate & "&recDateTo=&sortOpt=1&dstSupName=" & iSupplierIndex.ToString & "&dstStore=" & sStoreNumber & "&store=" & sStoreNumber & "&InvDate_text=" & sStartDate2 & "&InvdateTo_text=" & sEndDate2 & "&FilterString=Invoice%20From%20Date%3A" & sStartDate2 & "~Invoice%20To%20Date%3A" & sEndDate2 & "")
 
-                                        Dim sCode As String = Uri.EscapeDataString(oUri.ToString)
                                         WriteToLog("Navigating to " & oUri.ToString, True)
                                         WebBrowser1.Navigate(oUri)
 
@@ -718,11 +711,9 @@ Public Class frmClearViewNavigator
     ''' </summary>
     Private Function MyColumnIndex(FrenchWordsToLookFor() As String, EnglishWordsToLookFor() As String) As Integer
         Dim iRetVal As Integer = 0
-        Dim iCtr As Integer = 0
         Try
             Dim oRows As HtmlElement = WebBrowser1.Document.GetElementById("ctl00_wa_tblStdReport").GetElementsByTagName("tr").Item(0)
             For iIndex As Integer = 0 To oRows.GetElementsByTagName("td").Count - 1
-                iCtr = iIndex
                 Dim iCheckingCounter As Integer = 0
                 ' Cells are scanned left to right, and within each cell the first word list is
                 ' tried before the second. The first cell that satisfies either list wins.
@@ -802,7 +793,7 @@ Public Class frmClearViewNavigator
     ''' Signs in through the identity page with the stored settings, and returns True when the
     ''' browser ends on the portal.
     ''' </summary>
-    Private Function GetToClearView_0() As Boolean
+    Private Function GetToClearView() As Boolean
         Dim bRetVal As Boolean = False
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -847,7 +838,6 @@ Public Class frmClearViewNavigator
             End If
             Me.Cursor = Cursors.WaitCursor
 
-            Dim bMcdSSoLink As Boolean = False
             WebBrowser1.Navigate("https://www.qssweb.com/clearview/mcdsso/mcdsso.aspx")
             Wait(2)
             ' Credentials are filled in only if the identity page appears within the configured
@@ -928,7 +918,6 @@ Public Class frmClearViewNavigator
         Dim bRetVal As Boolean = False
         Try
             Dim Message As String = ""
-            Dim MyAns As Boolean = False
             WebBrowser1.Navigate("https://www.atmcd.com/")
             If modWeb.WaitForPageToComplete(WebBrowser1, "gas.mcd.com", False, giSecondsToWaitForWebPage, "YGFRE#@WSFG*IKH&&") Then
                 WriteToLog("Got to gas.mcd.com", True)
@@ -960,16 +949,16 @@ Public Class frmClearViewNavigator
                     If modWeb.WaitForPageToComplete(WebBrowser1, "atmcd.com", False, giSecondsToWaitForWebPage, "YGFRE#@WSFG*IKH&&") Then
 
 
-                        Dim ptxt As HtmlElement
+                        Dim element As HtmlElement
                         ' Every element whose href contains the portal's sign-on page is clicked,
                         ' so several matching links each get a click.
-                        For Each ptxt In WebBrowser1.Document.All
-                            Dim Url As String = InternalURL(ptxt)
+                        For Each element In WebBrowser1.Document.All
+                            Dim Url As String = InternalURL(element)
                             If Url Is Nothing Then
                                 'nothing
                             Else
                                 If Url.Contains("https://www.qssweb.com/clearview/mcdsso/mcdsso.aspx") Then
-                                    ptxt.InvokeMember("click")
+                                    element.InvokeMember("click")
                                 End If
                             End If
                         Next
@@ -1003,7 +992,7 @@ Public Class frmClearViewNavigator
         Return sRetVal
     End Function
     Private Function SettingsAreSet() As Boolean
-        Dim bResotVal As Boolean = False
+        Dim bRetVal As Boolean = False
         Try
             ' Returns False whenever it prompts, even if the settings are then filled in on the
             ' form, so the caller has to check again.
@@ -1016,12 +1005,12 @@ Public Class frmClearViewNavigator
                 MsgBox(mess)
                 frmClearViewSettings.LoadTheForm(Me)
             Else
-                bResotVal = True
+                bRetVal = True
             End If
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "SettingsAreSet", ex.Message, Erl)
         End Try
-        Return bResotVal
+        Return bRetVal
     End Function
     Private Function GetToClearView2() As Boolean
         Dim bRetVal As Boolean = False

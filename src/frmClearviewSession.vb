@@ -306,7 +306,7 @@ Public Class frmClearviewSession
 
     End Function
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles TimerRefresh.Tick
+    Private Sub TimerRefresh_Tick(sender As Object, e As EventArgs) Handles TimerRefresh.Tick
         Try
             miRefreshSeconds -= 1
             lblRefreshSeconds.Text = miRefreshSeconds
@@ -372,7 +372,7 @@ Public Class frmClearviewSession
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "Timer1_Tick", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "TimerRefresh_Tick", ex.Message, Erl())
         Finally
             TimerRefresh.Enabled = True
             Me.Cursor = Cursors.Default
@@ -517,29 +517,29 @@ Public Class frmClearviewSession
             lblUserID.Text = "N/A"
 
             If WebBrowser1.Url.ToString.Contains("atmcd.com") Then
-                Dim sHRML As String = WebBrowser1.Document.Body.InnerHtml.ToString()
+                Dim sHTML As String = WebBrowser1.Document.Body.InnerHtml.ToString()
 
                 'first accountName
-                Dim lStartIndex As Long = InStr(sHRML, "accountName:")
+                Dim lStartIndex As Long = InStr(sHTML, "accountName:")
                 ' Same 1-based/0-based offset: the opening quote's 1-based position is the 0-based
                 ' index of the first character inside the quotes. The closing quote's position
                 ' minus 1 is its 0-based index, so the length is the quoted text alone. Example:
                 ' in accountName:"abc" the quotes are at 13 and 17, so Substring(13, 3) = "abc".
                 ' If the key is absent, InStr returns 0 and the quote search starts from the top
                 ' of the page.
-                lStartIndex = InStr(lStartIndex + 1, sHRML, """", vbTextCompare)
-                Dim lEndIndex As Long = InStr(lStartIndex + 1, sHRML, """", vbTextCompare) - 1
-                lblAccountName.Text = sHRML.Substring(lStartIndex, lEndIndex - lStartIndex)
+                lStartIndex = InStr(lStartIndex + 1, sHTML, """", vbTextCompare)
+                Dim lEndIndex As Long = InStr(lStartIndex + 1, sHTML, """", vbTextCompare) - 1
+                lblAccountName.Text = sHTML.Substring(lStartIndex, lEndIndex - lStartIndex)
 
-                lStartIndex = InStr(sHRML, "sessionId:")
-                lStartIndex = InStr(lStartIndex + 1, sHRML, """", vbTextCompare)
-                lEndIndex = InStr(lStartIndex + 1, sHRML, """", vbTextCompare) - 1
-                lblSessionID.Text = sHRML.Substring(lStartIndex, lEndIndex - lStartIndex)
+                lStartIndex = InStr(sHTML, "sessionId:")
+                lStartIndex = InStr(lStartIndex + 1, sHTML, """", vbTextCompare)
+                lEndIndex = InStr(lStartIndex + 1, sHTML, """", vbTextCompare) - 1
+                lblSessionID.Text = sHTML.Substring(lStartIndex, lEndIndex - lStartIndex)
 
-                lStartIndex = InStr(sHRML, "userId:")
-                lStartIndex = InStr(lStartIndex + 1, sHRML, """", vbTextCompare)
-                lEndIndex = InStr(lStartIndex + 1, sHRML, """", vbTextCompare) - 1
-                lblUserID.Text = sHRML.Substring(lStartIndex, lEndIndex - lStartIndex)
+                lStartIndex = InStr(sHTML, "userId:")
+                lStartIndex = InStr(lStartIndex + 1, sHTML, """", vbTextCompare)
+                lEndIndex = InStr(lStartIndex + 1, sHTML, """", vbTextCompare) - 1
+                lblUserID.Text = sHTML.Substring(lStartIndex, lEndIndex - lStartIndex)
 
                 If Not lblAccountName.Text = "N/A" And Not lblUserID.Text = "N/A" Then
 
@@ -766,12 +766,12 @@ Public Class frmClearviewSession
 
                         Dim sMFA As String = ""
                         Dim sRow As String = ""
-                        Dim sICode As String = WebBrowser1.Document.GetElementById("loginForm").InnerText
-                        If Not sICode = "" Then
+                        Dim sLoginText As String = WebBrowser1.Document.GetElementById("loginForm").InnerText
+                        If Not sLoginText = "" Then
 
-                            Dim lPoundPos As Integer = InStr(sICode, "#")
+                            Dim lPoundPos As Integer = InStr(sLoginText, "#")
                             If lPoundPos > 0 Then
-                                Dim lSpacePos As Integer = InStr(lPoundPos + 2, sICode, " ")
+                                Dim lSpacePos As Integer = InStr(lPoundPos + 2, sLoginText, " ")
                                 ' InStr is 1-based and Substring is 0-based, so passing lPoundPos
                                 ' as the start index begins just after the '#'. The space search
                                 ' starts two characters later, so the row is at least one
@@ -779,7 +779,7 @@ Public Class frmClearviewSession
                                 ' the space at 10, so Substring(7, 3) = "B7 ", which Trim turns
                                 ' into "B7". With no space after the row, the length goes negative
                                 ' and Substring throws; the Catch logs it and ends this pass.
-                                sRow = sICode.Substring(lPoundPos, lSpacePos - lPoundPos).Trim
+                                sRow = sLoginText.Substring(lPoundPos, lSpacePos - lPoundPos).Trim
 
                             End If
 

@@ -7,11 +7,9 @@ Imports VB = Microsoft.VisualBasic
 Public Class frmExportedToAcomba
     Private msModuleName As String = "frmExportedToAcomba"
     Private mbOK As Boolean = False
-    Dim moDataSet As System.Data.DataSet
 
     Private Sub TranslateThisForm()
 
-        Dim ControlList As New List(Of modTranslation.ControlToTranslate_struc)
         Try
 
             TranslateMyControl(cmdCheckAll, Me)
@@ -27,13 +25,13 @@ Public Class frmExportedToAcomba
 
     End Sub
 
-    Private Sub frmExportToAcomba_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmExportedToAcomba_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         SaveFormPosition(Me)
 
     End Sub
 
-    Private Sub frmExportToAcomba_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmExportedToAcomba_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         Try
             Call Me.TranslateThisForm()
@@ -44,8 +42,6 @@ Public Class frmExportedToAcomba
 
             LoadTheList(ListView1)
 
-            mbOK = mbOK
-
         Catch ex As System.Exception
             WriteToErrorLog(msModuleName, "LoadTheForm", ex.Message, Erl)
         End Try
@@ -55,14 +51,12 @@ Public Class frmExportedToAcomba
 
     Private Function LoadTheList(ByRef MyList As ListView) As Boolean
 
-        Dim iCount As Integer
         Dim sCompanyPath As String
         Dim sCompanyName As String
         Dim newitem As ListViewItem
         Dim sSQL As String
         Dim MyTxn As New OleDbCommand
         Dim MyTxnDR As OleDbDataReader
-        Dim sMissingFile As String
 
 
         Cursor = Cursors.WaitCursor

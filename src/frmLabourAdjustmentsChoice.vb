@@ -8,15 +8,15 @@ Public Class frmLabourAdjustmentsChoice
             ' leave it False.
             mbOK = False
             Me.ShowDialog(CallingForm)
-            ' MyChoice stays unchanged unless confirmed: 0 loads the selected date, 1 moves the
-            ' active list.
+            ' MyChoice stays unchanged unless confirmed: LoadFromDate loads the selected date,
+            ' ChangeExistingDate moves the active list.
             If mbOK Then
                 LoadTheForm = True
                 If rbLoadDate.Checked Then
-                    MyChoice = 0
+                    MyChoice = LabourAdjustmentDateChangeChoice_e.LoadFromDate
                 End If
                 If rbChangeDate.Checked Then
-                    MyChoice = 1
+                    MyChoice = LabourAdjustmentDateChangeChoice_e.ChangeExistingDate
                 End If
             End If
         Catch ex As Exception

@@ -73,8 +73,7 @@ Public Class frmLabourAdjustmentsEditor
 
     Private Sub PopulateComboBoxes()
         Dim ds As DataSet
-        Dim i, c As Short
-        Dim li As ListViewItem
+        Dim i As Short
 
         Try
             'populate charge to nominals
@@ -87,7 +86,6 @@ Public Class frmLabourAdjustmentsEditor
             ' them empty.
             If ds.Tables(0).Rows.Count > 0 Then
                 For i = 0 To ds.Tables(0).Rows.Count - 1
-                    li = New ListViewItem
                     cboChargeTo.Items.Add(New ComboBoxItem(ds.Tables(0).Rows(i).Item(3).ToString, ds.Tables(0).Rows(i).Item(2).ToString))
                     cboFrom.Items.Add(New ComboBoxItem(ds.Tables(0).Rows(i).Item(3).ToString, ds.Tables(0).Rows(i).Item(2).ToString))
                 Next
@@ -110,16 +108,16 @@ Public Class frmLabourAdjustmentsEditor
 
             PopulateComboBoxes()
 
-            cboChargeTo.Text = li.SubItems(0).Text
-            cboFrom.Text = li.SubItems(1).Text
-            cboEmployee.Text = li.SubItems(2).Text
-            txtHours.Text = li.SubItems(3).Text
+            cboChargeTo.Text = li.SubItems(LabourColumns.ChargeTo).Text
+            cboFrom.Text = li.SubItems(LabourColumns.From).Text
+            cboEmployee.Text = li.SubItems(LabourColumns.Employee).Text
+            txtHours.Text = li.SubItems(LabourColumns.Hours).Text
             ' Setting a picker fires ValueChanged, which rewrites txtHours from the two times, so
-            ' column 3 gives way to computed hours. A CDate failure is caught and the dialog never
+            ' the Hours column gives way to computed hours. A CDate failure is caught and the dialog never
             ' opens.
-            dpFrom.Value = CDate(li.SubItems(5).Text)
-            dpTo.Value = CDate(li.SubItems(6).Text)
-            txtCost.Text = li.SubItems(4).Text
+            dpFrom.Value = CDate(li.SubItems(LabourColumns.TimeFrom).Text)
+            dpTo.Value = CDate(li.SubItems(LabourColumns.TimeTo).Text)
+            txtCost.Text = li.SubItems(LabourColumns.Cost).Text
 
             ' Blocks until closed. mbOK turns True only through Save, so any other close leaves
             ' the item untouched.
@@ -127,14 +125,14 @@ Public Class frmLabourAdjustmentsEditor
 
             If mbOK = True Then
                 'change on the entry list
-                li.SubItems(0).Text = cboChargeTo.Text
-                li.SubItems(1).Text = cboFrom.Text
-                li.SubItems(2).Text = cboEmployee.Text
-                li.SubItems(3).Text = txtHours.Text
+                li.SubItems(LabourColumns.ChargeTo).Text = cboChargeTo.Text
+                li.SubItems(LabourColumns.From).Text = cboFrom.Text
+                li.SubItems(LabourColumns.Employee).Text = cboEmployee.Text
+                li.SubItems(LabourColumns.Hours).Text = txtHours.Text
                 ' Written back in a fixed format that CDate reads on the next edit.
-                li.SubItems(5).Text = Format(dpFrom.Value, "yyyy-MM-dd HH:mm:ss")
-                li.SubItems(6).Text = Format(dpTo.Value, "yyyy-MM-dd HH:mm:ss")
-                li.SubItems(4).Text = txtCost.Text
+                li.SubItems(LabourColumns.TimeFrom).Text = Format(dpFrom.Value, "yyyy-MM-dd HH:mm:ss")
+                li.SubItems(LabourColumns.TimeTo).Text = Format(dpTo.Value, "yyyy-MM-dd HH:mm:ss")
+                li.SubItems(LabourColumns.Cost).Text = txtCost.Text
                 bReturn = True
             End If
 

@@ -60,14 +60,14 @@ Public Class frmMFA
         Try
             If ListView1.SelectedItems.Count > 0 Then
                 ' SubItems(1) is the Row number, not the ID. The edit is saved by row number.
-                Dim lngID As Integer = ListView1.SelectedItems(0).SubItems(1).Text
-                Dim lngCode As String = ListView1.SelectedItems(0).SubItems(2).Text
-                Dim lngNewCode As String
-                lngNewCode = InputBox("New Code For # " & lngID, "New Code", lngCode)
+                Dim iRow As Integer = ListView1.SelectedItems(0).SubItems(1).Text
+                Dim sCode As String = ListView1.SelectedItems(0).SubItems(2).Text
+                Dim sNewCode As String
+                sNewCode = InputBox("New Code For # " & iRow, "New Code", sCode)
                 ' An empty result, from Cancel or a blank entry, or an unchanged code skips the
                 ' save.
-                If lngNewCode <> lngCode And lngNewCode <> "" Then
-                    If SaveMyMFA(lngID, lngNewCode) Then
+                If sNewCode <> sCode And sNewCode <> "" Then
+                    If SaveMyMFA(iRow, sNewCode) Then
                         LoadTheList(ListView1)
                     End If
                 End If
@@ -89,8 +89,7 @@ Public Class frmMFA
             SetStatus("Building List...", Color.Yellow)
             ' Writes "00000000" only to the rows from 1 to 100 that are missing, so a row deleted
             ' anywhere comes back and the codes of the others are kept.
-            Dim lngCnt As Integer = 1
-            For I As Integer = lngCnt To 100
+            For I As Integer = 1 To 100
                 If GetMyMFA(I) = "" AndAlso SaveMyMFA(I, "00000000") Then
                     My.Application.DoEvents()
                 End If

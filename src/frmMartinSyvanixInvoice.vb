@@ -208,10 +208,10 @@ Public Class frmMartinSyvanixInvoice
     Private Sub PickDateRange(bFromStart As Boolean)
 
         Try
-            Dim bShowWeekNumber As Boolean
-            bShowWeekNumber = True
+            Dim bMultipleSelected As Boolean
+            bMultipleSelected = True
 
-            If frmPickDate.LoadTheForm(dFrom, dTo, bFromStart, bShowWeekNumber, Me) Then
+            If frmPickDate.LoadTheForm(dFrom, dTo, bFromStart, bMultipleSelected, Me) Then
 
                 lblFrom.Text = Format(dFrom, "yyyy-MM-dd")
                 ' An end picked before the start is pulled up to the start, so the query never
@@ -370,11 +370,11 @@ Public Class frmMartinSyvanixInvoice
     Private Sub MarkAsExportedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MarkAsExportedToolStripMenuItem.Click
         MarkAsExportedOrNot(True)
     End Sub
-    Private Sub MarkAsExportedOrNot(MarkAsReported As Boolean)
+    Private Sub MarkAsExportedOrNot(MarkAsExported As Boolean)
         Try
             If ListView1.SelectedItems.Count > 0 Then
                 For Each oItem As ListViewItem In ListView1.SelectedItems
-                    If UpdateExportedFlag(MakeZeroIfNull(oItem.Text, ""), MarkAsReported, "tblSyvanixInvoices") Then
+                    If UpdateExportedFlag(MakeZeroIfNull(oItem.Text, ""), MarkAsExported, "tblSyvanixInvoices") Then
                     End If
                 Next
                 LoadTheList()
@@ -408,7 +408,7 @@ Public Class frmMartinSyvanixInvoice
             WriteToErrorLog(msModuleName, "DeleteSelectedToolStripMenuItem_Click", ex.Message, Erl)
         End Try
     End Sub
-    Private Sub ToolStripLabel1_Click(sender As Object, e As EventArgs) Handles Label_Company.Click
+    Private Sub Label_Company_Click(sender As Object, e As EventArgs) Handles Label_Company.Click
 
 
     End Sub

@@ -174,13 +174,13 @@ Public Class frmTransfers
                 ' skipped.
                 If MySourceRow.Cells(4).Value IsNot Nothing Then
                     'dont use blank lines like line 1
-                    Dim MySourceTargetName As String = MySourceRow.Cells(4).Value.ToString
+                    Dim sSenderName As String = MySourceRow.Cells(4).Value.ToString
                     ' Each restaurant tab's first control must be its grid. If no tab text
                     ' matches, the sender is none of the companies and the row is skipped, as a
                     ' receiver with no account number is.
                     MyTargetGrid = Nothing
                     For Each MyTabPage As TabPage In TabControl1.TabPages
-                        If MyTabPage.Text = MySourceTargetName Then
+                        If MyTabPage.Text = sSenderName Then
                             MyTargetGrid = MyTabPage.Controls(0)
                         End If
                     Next
@@ -295,7 +295,7 @@ ExitMe:
         End Try
         Return Result
     End Function
-    Private Function AddTheCreditsToMyGrid(ByRef MyTargetGrid As DataGridView, ByVal sFromAccount As String) As Boolean
+    Private Function AddTheCreditsToMyGrid(ByRef MyTargetGrid As DataGridView, ByVal sFromIdentifier As String) As Boolean
         Dim Result As Boolean = False
         Try
             Dim iRowCount As Integer = MyTargetGrid.Rows.Count
@@ -303,8 +303,8 @@ ExitMe:
             ' is the grid's new-row placeholder and is skipped.
             For c As Integer = 0 To iRowCount - 2
                 If MyTargetGrid.Rows(c).Cells(1).Value IsNot Nothing Then
-                    Dim sAccountNumber As String = AcombaCompanyInfo(ColName_AcombaCompany.Identifier, sFromAccount, ColName_AcombaCompany.AccountNumber)
-                    Dim sDescription As String = "From: " & sFromAccount
+                    Dim sAccountNumber As String = AcombaCompanyInfo(ColName_AcombaCompany.Identifier, sFromIdentifier, ColName_AcombaCompany.AccountNumber)
+                    Dim sDescription As String = "From: " & sFromIdentifier
                     Dim sItem As String = MyTargetGrid.Rows(c).Cells(1).Value.ToString
                     Dim dAmount As Double = MakeZeroIfNull(MyTargetGrid.Rows(c).Cells(2).Value.ToString, "Amount")
                     Dim sAmount As String = (FormatNumber(dAmount, 2, GroupDigits:=TriState.True))
@@ -315,9 +315,9 @@ ExitMe:
                         Dim sNewAcombaIdentifier As String = MyTargetGrid.Rows(c).Cells(1).Value.ToString.Replace("To: ", "")
                         Dim sNewAcombaAccount As String = AcombaCompanyInfo(ColName_AcombaCompany.Identifier, sNewAcombaIdentifier, ColName_AcombaCompany.AccountNumber)
                         Dim sMyAccountNumber As String = AcombaCompanyInfo(ColName_AcombaCompany.CompanyName, sNewAcombaIdentifier, ColName_AcombaCompany.AccountNumber)
-                        Dim sMyCompany As String = AcombaCompanyInfo(ColName_AcombaCompany.Identifier, sFromAccount, ColName_AcombaCompany.CompanyName)
+                        Dim sMyCompany As String = AcombaCompanyInfo(ColName_AcombaCompany.Identifier, sFromIdentifier, ColName_AcombaCompany.CompanyName)
                         Dim MyTabGrid As DataGridView =
-                            DataGriViewFromAccountNumber(TabControl1, sMyAccountNumber)
+                            DataGridViewFromAccountNumber(TabControl1, sMyAccountNumber)
                         ' The receiving tab gets a credit from the sender's account and a matching
                         ' debit to the target account.
                         MyTabGrid.Rows.Add(sAccountNumber, sDescription, "", sAmount)
