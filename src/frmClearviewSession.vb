@@ -82,7 +82,6 @@ Public Class frmClearviewSession
     Private Function GetToClearView2() As Boolean
         Dim bAns As Boolean = False
         Try
-            Dim bSignInSuccessful As Boolean = False
 
             Me.Cursor = Cursors.WaitCursor
 
@@ -226,7 +225,6 @@ Public Class frmClearviewSession
         Try
             Dim sMessage As String = ""
 
-            Dim bMessageShownOnce As Boolean = False
 
             WebBrowser1.Navigate("https://www.atmcd.com/")
 

@@ -166,7 +166,6 @@ Public Class frmTransfers
         Dim iErrorLine As Int32 = 0
         Try
             Dim MyTargetGrid As DataGridView = Nothing
-            Dim MyTargetName As String = ""
             'Create the trasfers into each respective exit from the source line
             For Each MySourceRow As DataGridViewRow In dgTransfers.Rows
                 ' Columns are read by position. Cell 4 holds the sending restaurant (the tab

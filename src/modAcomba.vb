@@ -39,10 +39,6 @@ Module modAcomba
             sReturn &= "E" & Format(MyAccountingSummaryStructure.Entry_Date, "yyMMdd") & sHeader & MyAccountingSummaryStructure.RelatingCompany.Reference_Number & vbNewLine
 
 
-            Dim dInterac As Double = 0
-            Dim dGiftCardOther As Double = 0
-            Dim sDonationText As String = ""
-            Dim bDonationIsNegative As Boolean = False
 
             Dim sSingleRowReturned As String = ""
 
@@ -421,10 +417,6 @@ Module modAcomba
             sReturn &= "E" & Format(MyAccountingSummaryStructure.Entry_Date, "yyMMdd") & sHeader & MyAccountingSummaryStructure.RelatingCompany.Reference_Number & vbNewLine
 
 
-            Dim dInterac As Double = 0
-            Dim dGiftCardOther As Double = 0
-            Dim sDonationText As String = ""
-            Dim bDonationIsNegative As Boolean = False
 
 
             Dim sSingleRowReturned As String = ""
@@ -587,10 +579,6 @@ Module modAcomba
             sReturn &= "E" & Format(MyAccountingSummaryStructure.Entry_Date, "yyMMdd") & sHeader & MyAccountingSummaryStructure.RelatingCompany.Reference_Number & vbNewLine
 
 
-            Dim dInterac As Double = 0
-            Dim dGiftCardOther As Double = 0
-            Dim sDonationText As String = ""
-            Dim bDonationIsNegative As Boolean = False
 
 
             Dim sSingleRowReturned As String = ""
@@ -951,8 +939,6 @@ Module modAcomba
             sReturn &= "E" & Format(MyAccountingSummaryStructure.Entry_Date, "yyMMdd") & sHeader & MyAccountingSummaryStructure.RelatingCompany.Reference_Number & vbNewLine
 
 
-            Dim dInterac As Double = 0
-            Dim dGiftCardOther As Double = 0
 
             Dim sSingleRowReturned As String = ""
 
@@ -1104,9 +1090,6 @@ Module modAcomba
 
             End If
 
-            Dim dSalesProduct As Double = 0
-            Dim dSalesNonProduct As Double = 0
-            Dim SalesMcFoodRev As Double = 0
 
             If MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.McDelivery_Check Then
                 If BuildSingleRow(MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.McDelivery_Debit, sPrefix & MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.McDelivery_Name, MyAccountingSummaryStructure.McDelivery, 0, sSingleRowReturned) Then
@@ -1188,7 +1171,6 @@ Module modAcomba
                 BuildAccountingSummarySales = False
 
                 Dim sMessage As String = ""
-                Dim sDifference As String = ""
 
                 ' Positive means debits exceed credits. With debits of 1000.00 and credits of
                 ' 998.75, the difference is 1.25, and a 1.25 credit to DifferenceCredit levels the
@@ -1283,8 +1265,6 @@ Module modAcomba
 
             'Gift Card
             Dim dGiftCardOtherAmount As Double = 0
-            Dim dDonationAmount As Double = 0
-            Dim dMcDonationAmount As Double = 0
             Dim sSingleRowReturned As String = ""
 
             Dim dBalanceGiftCardOther As Double = MyAccountingSummaryStructure.Sales_Gift_Card - dGiftCardOtherAmount
@@ -1330,7 +1310,6 @@ Module modAcomba
 
             Dim sReturn As String = sReturnedText
 
-            Dim dNetTotal As Double = 0
             Dim sPrefix As String = ""
             sPrefix = MyAccountingSummaryStructure.RelatingCompany.RelatingChartOfAccounts.Prefix
             If sPrefix.Length > 2 Then
@@ -1683,8 +1662,6 @@ Module modAcomba
             ' This entry line carries no company reference number.
             sReturn &= "E" & Format(MyStructure.InvoiceDate, "yyMMdd") & sHeader & vbNewLine
 
-            Dim dCreditSum As Double = 0
-            Dim dDebitSum As Double = 0
             Dim dInvoiceSum As Double = 0
 
             Dim sSingleRowReturned As String = ""
@@ -1739,8 +1716,6 @@ Module modAcomba
             sReturn &= "LGL7" & vbNewLine
             sReturn &= "E" & Format(MyStructure.InvoiceDate, "yyMMdd") & sHeader & vbNewLine
 
-            Dim dCreditSum As Double = 0
-            Dim dDebitSum As Double = 0
             Dim dInvoiceSum As Double = 0
 
             Dim sSingleRowReturned As String = ""

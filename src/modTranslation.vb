@@ -86,7 +86,6 @@ Module modTranslation
     End Sub
 
     Private Sub DoAllContextMenuItems(ByRef oControl As Object, sFormName As String, sParentname As String)
-        Dim Mymenu As ToolStripMenuItem
 
         Try
             ' top level item
@@ -106,7 +105,6 @@ Module modTranslation
     End Sub
 
     Private Sub DoAllSubItems(ByRef oControl As Object, sFormName As String, sParentname As String)
-        Dim Mymenu As ToolStripMenuItem
 
         Try
             ' top item
