@@ -232,8 +232,7 @@ Public Class frmAccountingSummary
             ' current. False stops CompanyChanged from calling back into LoadTheList.
             CompanyChanged(False)
             ListView1.Items.Clear()
-            Dim sSQL As String = ""
-            sSQL = sSQL & " SELECT *  "
+            Dim sSQL As String = " SELECT *  "
             ' Both branches must yield a Sales_Deposits column, because SetList has a column
             ' tagged Sales_Deposits and the row loop reads every tag from the reader. The subquery
             ' sums the cash deposits linked to each summary row.

@@ -113,8 +113,8 @@ Public Class frmLabourAdjustmentsEditor
             cboEmployee.Text = li.SubItems(LabourColumns.Employee).Text
             txtHours.Text = li.SubItems(LabourColumns.Hours).Text
             ' Setting a picker fires ValueChanged, which rewrites txtHours from the two times, so
-            ' the Hours column gives way to computed hours. A CDate failure is caught and the dialog never
-            ' opens.
+            ' the Hours column gives way to computed hours. A CDate failure is caught and the
+            ' dialog never opens.
             dpFrom.Value = CDate(li.SubItems(LabourColumns.TimeFrom).Text)
             dpTo.Value = CDate(li.SubItems(LabourColumns.TimeTo).Text)
             txtCost.Text = li.SubItems(LabourColumns.Cost).Text
