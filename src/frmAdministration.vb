@@ -89,7 +89,7 @@ Public Class frmAdministration
                     ValueP1.Add("UniqueID", txtUniqueID.Text)
                     ValueP1.Add("IP_Internal", GetIPv4Addresses)
                     ValueP1.Add("ComputerName", My.Computer.Name)
-                    ValueP1.Add("UserName", My.User.Name.Replace("\", "\\"))
+                    ValueP1.Add("UserName", My.User.Name)
 
                     lblServerID.Text = RESTInsert("`garneren`.`tblsites`", ValueP1)
                     bOk = True
@@ -103,7 +103,7 @@ Public Class frmAdministration
                     ValueP1.Add("UniqueID", txtUniqueID.Text)
                     ValueP1.Add("IP_Internal", GetIPv4Addresses)
                     ValueP1.Add("ComputerName", My.Computer.Name)
-                    ValueP1.Add("UserName", My.User.Name.Replace("\", "\\"))
+                    ValueP1.Add("UserName", My.User.Name)
                     ValueP1.Add("AllowUpdate", CStr(0))
 
                     ' Registry and globals change only when the update returns 1. ServerID is

@@ -585,8 +585,8 @@ Public Module modProgram
                     sReturnID = MyTable.Rows(0).Item("ID").ToString
 
                     oNVC.Add("tblSite_ID", sReturnID)
-                    oNVC.Add("ComputerName", My.Computer.Name.Replace("\", "\\"))
-                    oNVC.Add("UserName", My.User.Name.Replace("\", "\\"))
+                    oNVC.Add("ComputerName", My.Computer.Name)
+                    oNVC.Add("UserName", My.User.Name)
                     oNVC.Add("AppVersion", My.Application.Info.Version.ToString)
 
                     Dim nID As String = RESTInsert("`garneren`.`tblOpenLog`", oNVC)

@@ -53,7 +53,7 @@ Public Class AdministrationTests
     Public Sub RegistrationIsRefusedAgainUntilTheServerAllowsIt()
         Dim sID As String = Register(msTag & " A")
         Dim dr As DataRow = Site(sID)
-        Assert.Equal({msTag & " A", Environment.MachineName, "0"}, {CStr(dr("SiteName")), CStr(dr("ComputerName")), CStr(dr("AllowUpdate"))})
+        Assert.Equal({msTag & " A", Environment.MachineName, New ApplicationServices.User().Name, "0"}, {CStr(dr("SiteName")), CStr(dr("ComputerName")), CStr(dr("UserName")), CStr(dr("AllowUpdate"))})
         Dim sServerID As String = "", sStoredID As String = ""
         Assert.True(ReadFromRegistry(Security_e.ServerID, sServerID) And ReadFromRegistry(Security_e.UniqueIdentifier, sStoredID))
         Assert.Equal({CStr(dr("ID")), sID}, {sServerID, sStoredID})
