@@ -20,7 +20,7 @@ Public Class frmPickDate
         Dim bRetcode As Boolean = False
         Try
             ' Reset both flags so that a reused form does not carry over a previous OK or range; a
-            ' range passed in stays a range until another date is picked.
+            ' range passed in stays a range until another date is picked, with the mouse or the keys.
             mbOK = False : mbMultiple = MultipleSelected
 
             If MultipleSelected Then
@@ -74,6 +74,8 @@ Public Class frmPickDate
 
     Private Sub MonthCalendar1_DateChanged(ByVal sender As Object, _
                               ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar1.DateChanged
+        ' The keyboard and code raise DateChanged only; the selection is checked as for the mouse.
+        MonthCalendar1_DateSelected(sender, e)
 
     End Sub
 

@@ -149,14 +149,24 @@ Public Class AccountingSummaryTests
         End Using
     End Sub
 
-    ' Picking the end of the range with OK keeps both ends.
+    ' Picking the end of the range with OK keeps both ends. A day moved to as the keys move it
+    ' (DateChanged with no DateSelected), then OK, changes only the end asked for.
     <Fact>
-    Public Sub OkOnThePickedRangeKeepsIt()
-        Using f As New frmAccountingSummary, t As Timer = OnDialog(Sub(d) CType(d, frmPickDate).cmdOk.PerformClick())
+    Public Sub OkKeepsThePickedRangeAndADayMovedToChangesOnlyTheAskedEnd()
+        Dim dDay As Date = Nothing
+        Using f As New frmAccountingSummary, t As Timer = OnDialog(Sub(d)
+                                                                       Dim p As frmPickDate = CType(d, frmPickDate)
+                                                                       If dDay <> Nothing Then p.MonthCalendar1.SetDate(dDay)
+                                                                       p.cmdOk.PerformClick()
+                                                                   End Sub)
             f.Show()
-            Dim sRange As String = f.lblFrom.Text & "|" & f.txtTo.Text
+            Dim sTo As String = f.txtTo.Text
+            Dim sRange As String = f.lblFrom.Text & "|" & sTo
             f.cmdTo.PerformClick()
             Assert.Equal(sRange, f.lblFrom.Text & "|" & f.txtTo.Text)
+            dDay = CDate(f.lblFrom.Text).AddDays(2)
+            f.cmdFrom.PerformClick()
+            Assert.Equal(Format(dDay, "yyyy-MM-dd") & "|" & sTo, f.lblFrom.Text & "|" & f.txtTo.Text)
         End Using
     End Sub
 
